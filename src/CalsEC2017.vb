@@ -306,9 +306,9 @@ Public Class Utility
         dlgrt = MessageBox.Show(msg, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
-    Public Shared Function ShowConfirmMsg(msg As String, Optional caption As String = "確認", Optional button As MessageBoxButtons = MessageBoxButtons.YesNo, Optional icon As MessageBoxIcon = MessageBoxIcon.Question) As DialogResult
+    Public Shared Function ShowConfirmMsg(msg As String, Optional caption As String = "確認", Optional messageBoxButtons As MessageBoxButtons = Windows.Forms.MessageBoxButtons.YesNo, Optional messageBoxIcon As MessageBoxIcon = Windows.Forms.MessageBoxIcon.Question) As DialogResult
         ' The second button is the default, so pressing Enter on a Yes/No prompt answers No.
-        Return MessageBox.Show(msg, caption, button, icon, MessageBoxDefaultButton.Button2)
+        Return MessageBox.Show(msg, caption, messageBoxButtons, messageBoxIcon, MessageBoxDefaultButton.Button2)
     End Function
 
     Public Shared Function ShowCompletedMsg(msg As String, Optional caption As String = "確認") As DialogResult

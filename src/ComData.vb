@@ -80,6 +80,12 @@ Public Class ComData
     ''' </summary>
     Public Const CHK_NON_LLF As Short = 5     'LAYERL_S.PDFが格納されていない。
 
+    Public Const VAL_NO_ERROR As Short = CHK_OK
+    Public Const VAL_NONWRITE_ERROR As Short = CHK_NON_WRT
+    Public Const VAL_NOTUSEDCHAR_ERROR As Short = CHK_NOT_USE
+    Public Const VAL_OVERLENGTH_ERROR As Short = CHK_OVR_DATA
+    Public Const VAL_NOTFOUND_ERROR As Short = CHK_NON_FILE
+
     Public Const LAYERLISTFILE_NAME As String = "LAYERL_S.PDF"
 
     ''' <summary>
@@ -210,4 +216,16 @@ Public Class ComData
 
 #End Region
 
+End Class
+
+Public Class ComConst
+    ''' <summary>
+    ''' Validation.CheckValueの戻り値（ComData.CHK_*と同じ値）
+    ''' </summary>
+    Public Enum RCODE As Short
+        SUCCESS = ComData.CHK_OK
+        NOVALUE = ComData.CHK_NON_WRT
+        DATANG = ComData.CHK_NOT_USE
+        LENGTH = ComData.CHK_OVR_DATA
+    End Enum
 End Class

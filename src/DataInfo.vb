@@ -8,6 +8,13 @@ Public Class DataInfo
         reqMust                 'M:必須/必要な項目 Π:繰り返し
         reqConditional          'C:条件付の項目 ●：繰り返し
         reqOptional             'O:任意(オプション)項
+        reqMove = reqOptional   '必須でない項目
+    End Enum
+
+    Public Enum enmDataType
+        dtCharNum = 4           '日付
+        dtFreeChar = 5          '自由文字
+        dtFileName = 8          'ファイル名
     End Enum
 
     ''' <summary>
@@ -51,8 +58,8 @@ Public Class DataInfo
                    ByVal parent As Integer,
                    ByVal tab As String,
                    ByVal category As String,
-                   ByVal row As Integer,
-                   ByVal bikou As String)
+                   Optional ByVal row As Integer = -1,
+                   Optional ByVal bikou As String = "")
         Me.Name = name
         Me.Type = type
         Me.Size = size
