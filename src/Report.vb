@@ -541,7 +541,7 @@ Public Class Report
         If Not Saved Then Exit Sub
         Dim keepList As String() = GetFileNameList()
         Dim folderPath As String = System.IO.Path.Combine(_rootPath, _fileInfo.FolderName)
-        Dim fileNames() As String = System.IO.Directory.GetFiles(folderPath, "*.pdf", System.IO.SearchOption.TopDirectoryOnly)
+        Dim fileNames() As String = System.IO.Directory.GetFiles(folderPath, "*.*", System.IO.SearchOption.TopDirectoryOnly).Where(Function(f) System.IO.Path.GetExtension(f).ToUpper = ".PDF").ToArray
         Dim idx As Integer = 0
 
         ' New names go after the last row with values, never into blank rows before it. E.g. with
