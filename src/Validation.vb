@@ -64,7 +64,7 @@ Public Class Validation
     Dim num As Integer = target.Length
     For i As Integer = 0 To num - 1
       Dim tgt As String = target.Substring(i, 1)
-      Dim uni As Integer = Asc(tgt.Chars(0))
+      Dim uni As Integer = AscW(tgt.Chars(0))
 
       Dim sw As Boolean = False
       Dim tmpbytes As Byte()

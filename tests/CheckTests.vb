@@ -1,0 +1,144 @@
+''' <summary>
+''' 検査：妥当性チェックの件数と複数枚メディアの統合
+''' </summary>
+Public Class CheckTests
+
+    Private Shared Function ValidIndexC(path As String, mediaNo As String, mediaNum As String, instCode As String) As IndexC
+        Dim idx As New IndexC(path)
+        With idx.ConstData
+            .MediaNo = mediaNo
+            .MediaNum = mediaNum
+            .MediaKind = "CD-R"
+            .MediaFormat = "JOLIET"
+            .ConstNo = "123"
+            .ConstName = "見本庁舎改修工事"
+            .ConstField = "建築"
+            .ConstIndustry = "建築工事"
+            .ConstKind = "仮設工事"
+            .ConstForm = "鉄骨造"
+            .ConstMoney = "1000000"
+            .ConstStart = "2026-04-01"
+            .ConstEnd = "2027-03-31"
+            .ConstContent = "外壁改修"
+            .OrderData.OrderCode = "10000000"
+            .OrderData.OrderName = "大臣官房官庁営繕部"
+            .ContData.ContCode = "555"
+            .ContData.ContName = "見本建設"
+            With .InstData(0)
+                .InstCode = instCode
+                .InstName = "本庁舎"
+                .InstLati = "35.123456"
+                .InstLong = "139.123456"
+                .BuildData(0).BuildCode = "1"
+                .BuildData(0).BuildName = "本館"
+                .BuildData(0).BuildPlace = "架空県見本市"
+                .BuildData(0).BuildLati = "35.123456"
+                .BuildData(0).BuildLong = "139.123456"
+            End With
+        End With
+        idx.chgKikan(1)
+        Return idx
+    End Function
+
+    <Fact>
+    Public Sub IndexCCountsOneErrorOfEachKind()
+        Using tmp As New TempFolder
+            Dim idx As IndexC = ValidIndexC(tmp.Path, "1", "1", "11")
+            Dim ok As New CheckResult
+            Assert.True(idx.Validate(ok))
+            Assert.Equal(0, ok.ErrorCount)
+
+            idx.ConstData.ConstName = ""
+            idx.ConstData.ContData.ContName = "ｹﾝｾﾂ"
+            idx.ConstData.OrderData.OrderCode = "123456789"
+            idx.ConstData.InstData(0).BuildData(0).BuildLati = "35.1"
+            Dim r As New CheckResult
+            Assert.False(idx.Validate(r))
+            Assert.Equal("1,1,2,0", String.Join(",", r.NonWriteCount, r.NotUsedCharCount, r.OverLengthCount, r.NotFoundFileCount))
+            Assert.Equal(ComData.VAL_NONWRITE_ERROR, idx.ConstData.GetErrorNumber("ConstName"))
+            Assert.Equal(ComData.VAL_OVERLENGTH_ERROR, idx.ConstData.InstData(0).BuildData(0).GetErrorNumber("BuildLati"))
+            Assert.Contains(idx.GetErrorDetails().Cast(Of String)(), Function(s) s.StartsWith("3,施設情報,建築物情報,建築物基準点緯度,1,"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DrawingReportsMissingFileAndLayerList()
+        Using tmp As New TempFolder
+            Dim draw As New Drawing(tmp.Path, True)
+            With draw.DrawData(0)
+                .DrawName = "1階平面図"
+                .DrawKind = "平面図"
+                .DrawFloor = "1"
+                .DrawNum = "1"
+                .DrawNo = "1"
+                .DrawScale = "1/100"
+                .DrawInstCode = "11"
+                .DrawBuildCode = "1"
+                .DrawConstKind = "建築"
+                .DrawExist = "1"
+                .DrawFile = "D0001.PDF"
+            End With
+            Dim unsaved As New CheckResult
+            Assert.False(draw.Validate(unsaved))
+            Assert.False(unsaved.ExistsKanriFile)
+            Assert.Equal(1, unsaved.ErrorCount)
+
+            Assert.True(draw.SaveXml())
+            Dim r As New CheckResult
+            Assert.False(draw.Validate(r))
+            Assert.Equal(1, r.NotFoundFileCount)
+            Assert.False(r.ExistsLayerList)
+            Assert.Equal(2, r.ErrorCount)
+
+            tmp.Touch("DRAWINGF", "D0001.PDF")
+            tmp.Touch("DRAWINGF", ComData.LAYERLISTFILE_NAME)
+            Dim good As New CheckResult
+            Assert.True(draw.Validate(good))
+            Assert.Equal(0, good.ErrorCount)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReportWithoutManagementFileFails()
+        Using tmp As New TempFolder
+            Dim rep As New Report(ComData.enmFileKind.FILE_MEET, tmp.Path, True)
+            Dim r As New CheckResult
+            Assert.False(rep.Validate(r))
+            Assert.False(r.ExistsKanriFile)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReportCountsMissingFileAndRequiredFields()
+        Using tmp As New TempFolder
+            Dim rep As New Report(ComData.enmFileKind.FILE_PLAN, tmp.Path, True)
+            With rep.ShiryoData(0)
+                .MaterialBKind = "総合施工計画書"
+                .MaterialName = "総合施工計画書"
+                .FileName = "PLAN0001.PDF"
+                .SoftName = "見本ソフト"
+            End With
+            Assert.True(rep.SaveXml())
+            Dim r As New CheckResult
+            Assert.False(rep.Validate(r))
+            Assert.Equal(1, r.NonWriteCount)      ' 資料小分類 is required for construction work
+            Assert.Equal(1, r.NotFoundFileCount)
+            Assert.True(r.ExistsKanriFile)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SecondDiscIsMergedAfterTheFirst()
+        Using disc1 As New TempFolder, disc2 As New TempFolder
+            Assert.True(ValidIndexC(disc1.Path, "1", "2", "11").SaveXml())
+            Assert.True(ValidIndexC(disc2.Path, "2", "2", "22").SaveXml())
+
+            Dim idx As IndexC = Utility.LoadIndexCData(disc1.Path)
+            Assert.True(idx.MergeXml(disc2.Path, 2, 2))
+            Assert.Equal("11", idx.ConstData.InstData(0).InstCode)
+            Assert.Equal("22", idx.ConstData.InstData(1).InstCode)
+            Assert.Equal("本館", idx.ConstData.InstData(1).BuildData(0).BuildName)
+        End Using
+    End Sub
+
+End Class
