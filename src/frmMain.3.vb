@@ -99,8 +99,10 @@ Partial Public Class frmMain
 
         Dim checkResult As CheckResult = Nothing
         ' Outside check mode every report is validated. In check mode only a report already marked
-        ' Checked is validated; otherwise checkResult stays Nothing.
-        If _mode <> ComData.enmMode.Check OrElse report.Checked Then
+        ' Checked, or one read from a merged set of discs, is validated; otherwise checkResult
+        ' stays Nothing.
+        If _mode <> ComData.enmMode.Check OrElse report.Checked _
+            OrElse (frmStart.MultiChecked And report.Hash <> String.Empty) Then
             '入力チェック実施
             checkResult = New CheckResult
             Call report.Validate(checkResult)
@@ -181,8 +183,9 @@ Partial Public Class frmMain
 
         Dim checkResult As CheckResult = Nothing
         ' The same rule applies as for reports: in check mode an unchecked drawing is not
-        ' validated.
-        If _mode <> ComData.enmMode.Check OrElse drawing.Checked Then
+        ' validated unless it was read from a merged set of discs.
+        If _mode <> ComData.enmMode.Check OrElse drawing.Checked _
+            OrElse (frmStart.MultiChecked And drawing.Hash <> String.Empty) Then
             '入力チェック実施
             checkResult = New CheckResult
             Call drawing.Validate(checkResult)
