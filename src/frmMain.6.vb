@@ -613,10 +613,13 @@ Partial Public Class frmMain
             dir = .FileInfo.RootPath
           End If
 
+          ' The click that began editing the cell is ended first, so the picked name is not
+          ' overwritten by the editing control.
+          grdShiryoinfo.EndEdit()
           Using dlg As New OpenFileDialog()
             dlg.InitialDirectory = dir
             dlg.Title = "資料ファイルの選択"
-            dlg.Filter = "PDFファイル(*.PDF)|;*.pdf"
+            dlg.Filter = "PDFファイル(*.PDF)|*.PDF;*.pdf"
 
             If dlg.ShowDialog() = DialogResult.OK Then
               ' Only the file name is stored and the directory is dropped. A file picked from
@@ -656,6 +659,7 @@ Partial Public Class frmMain
             dir = .FileInfo.RootPath
           End If
 
+          grdDrawinfo.EndEdit()
           Using dlg As New OpenFileDialog()
             dlg.InitialDirectory = dir
             dlg.Title = "図面ファイルの選択"
@@ -710,6 +714,7 @@ Partial Public Class frmMain
           title = "資料オリジナルファイルの選択"
         End If
 
+        grdOriginal.EndEdit()
         Using dlg As New OpenFileDialog()
           dlg.InitialDirectory = dir
           dlg.Title = title
