@@ -22,9 +22,6 @@ Partial Public Class frmMain
             ElseIf (e.Modifiers And Keys.Control) = Keys.Control _
                     And e.KeyCode = Keys.V Then
                 Dim value = Clipboard.GetText()
-                ' The key is consumed here, so the grid does not also start editing the current
-                ' cell and paste the whole clipboard text into it.
-                e.SuppressKeyPress = True
 
                 ' Line breaks are normalised to LF so that CRLF, lone CR and LF all split into
                 ' rows the same way. For example, "a<Tab>b<CRLF>c<CRLF>" becomes the rows
