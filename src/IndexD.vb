@@ -382,6 +382,7 @@ Public Class IndexD
             XMLSW.WriteLine(MakeDataBetweenTag(cntInfo.ContCode, "受注者コード"))
             XMLSW.WriteLine(MakeDataBetweenTag(cntInfo.ContName, "受注者名称"))
             XMLSW.WriteLine(MakeEndTag("受注者情報"))
+            Dim isOutputedFirstInst As Boolean = False
             Dim instCount As Integer = idxD.InstData.Count - 1
             For j As Integer = 0 To instCount
                 Dim instInfo As InstInfo = idxD.InstData(j)
@@ -390,6 +391,7 @@ Public Class IndexD
                 If Not instInfo.HasValues Then
                     Continue For
                 End If
+                isOutputedFirstInst = True
                 ' 施設情報種別開始タグ/終了タグ出力
                 XMLSW.WriteLine(MakeStartTag("施設情報"))
                 ' 施設情報データ出力
@@ -427,9 +429,6 @@ Public Class IndexD
                 XMLSW.WriteLine(MakeEndTag("施設情報"))
             Next
             ' 施設情報種別開始タグ/終了タグ(空データ1個以上)出力
-            Dim isOutputedFirstInst As Boolean = False
-            ' The flag is set to False just above, so this block runs on every save. One empty
-            ' 施設情報 holding one empty 建築物情報 always follows the filled facilities.
             If Not isOutputedFirstInst Then
                 isOutputedFirstInst = True
                 XMLSW.WriteLine(MakeStartTag("施設情報"))

@@ -18,10 +18,9 @@ Public Class ReportInfo
     Private _errNumber As New Dictionary(Of String, Short)
 
     ''' <summary>
-    ''' Built only once, by the first instance, and shared by every instance, so the isKoji passed
-    ''' to that first constructor sets the requirement rules for all later reports.
+    ''' Built by each instance, whose isKoji sets its requirement rules.
     ''' </summary>
-    Private Shared _datainfos As Dictionary(Of String, DataInfo)
+    Private _datainfos As Dictionary(Of String, DataInfo)
     ''' <summary>資料大分類</summary>
     Public Property MaterialBKind() As String
         Get

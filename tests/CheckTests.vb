@@ -109,21 +109,30 @@ Public Class CheckTests
     End Sub
 
     <Fact>
-    Public Sub ReportCountsMissingFileAndRequiredFields()
+    Public Sub ReportCountsMissingFileAndRequiredFieldsOfItsOwnKind()
         Using tmp As New TempFolder
+            ' The design-work report is made first: its rules must not carry over to the other.
+            Dim design As New Report(ComData.enmFileKind.FILE_REPORT, tmp.Path, False)
             Dim rep As New Report(ComData.enmFileKind.FILE_PLAN, tmp.Path, True)
-            With rep.ShiryoData(0)
-                .MaterialBKind = "総合施工計画書"
-                .MaterialName = "総合施工計画書"
-                .FileName = "PLAN0001.PDF"
-                .SoftName = "見本ソフト"
-            End With
+            For Each info As ReportInfo In {rep.ShiryoData(0), design.ShiryoData(0)}
+                info.MaterialBKind = "総合施工計画書"
+                info.MaterialName = "総合施工計画書"
+                info.FileName = "PLAN0001.PDF"
+                info.SoftName = "見本ソフト"
+            Next
             Assert.True(rep.SaveXml())
+            Assert.True(design.SaveXml())
             Dim r As New CheckResult
             Assert.False(rep.Validate(r))
             Assert.Equal(1, r.NonWriteCount)      ' 資料小分類 is required for construction work
+            Assert.Equal(ComData.VAL_NONWRITE_ERROR, rep.ShiryoData(0).GetErrorNumber("MaterialSKind"))
             Assert.Equal(1, r.NotFoundFileCount)
             Assert.True(r.ExistsKanriFile)
+
+            Dim d As New CheckResult
+            Assert.False(design.Validate(d))
+            Assert.Equal(1, d.NonWriteCount)      ' 資料作成日 is required for design work
+            Assert.Equal(ComData.VAL_NONWRITE_ERROR, design.ShiryoData(0).GetErrorNumber("CreateDate"))
         End Using
     End Sub
 

@@ -82,4 +82,21 @@ Public Class IndexTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub IndexDWritesTheEmptyFacilityOnlyWhenNoneIsFilled()
+        Using tmp As New TempFolder
+            Dim idx As New IndexD(tmp.Path)
+            Dim xmlFile As String = Path.Combine(tmp.Path, "INDEX_D.XML")
+            Dim countFacilities = Function() File.ReadAllText(xmlFile, Text.Encoding.GetEncoding("Shift_JIS")).Split({"<施設情報>"}, StringSplitOptions.None).Length - 1
+            Assert.True(idx.SaveXml())
+            Assert.Equal(1, countFacilities())
+
+            idx.GyomuData.InstData(0).InstName = "見本庁舎"
+            idx.GyomuData.InstData(1).InstName = "別棟"
+            idx.GyomuData.InstData(1).BuildData(0).BuildName = "倉庫"
+            Assert.True(idx.SaveXml())
+            Assert.Equal(2, countFacilities())
+        End Using
+    End Sub
+
 End Class
