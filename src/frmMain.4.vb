@@ -494,7 +494,9 @@ Partial Public Class frmMain
                 End With
                 With zmentxtInput23.DataBindings
                     ' Clear must come before Add. Binding Text a second time on the same control
-                    ' throws.
+                    ' throws. Mono's Clear leaves the old binding attached to the box, so it is
+                    ' first kept from writing to the previous file's data.
+                    If .Count > 0 Then .Item(0).DataSourceUpdateMode = DataSourceUpdateMode.Never
                     .Clear()
                     .Add("Text", drawingInfo.Other, "Accept")
                 End With
@@ -517,6 +519,7 @@ Partial Public Class frmMain
                     .DefaultCellStyle.DataSourceNullValue = String.Empty
                 End With
                 With zmentxtInput23.DataBindings
+                    If .Count > 0 Then .Item(0).DataSourceUpdateMode = DataSourceUpdateMode.Never
                     .Clear()
                     .Add("Text", reportInfo.Other, "Accept")
                 End With

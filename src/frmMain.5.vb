@@ -260,12 +260,15 @@ Partial Public Class frmMain
             tabBasicInf.Tag = String.Empty
 
             'タブページとボタンの表示制御
+            ' Mono raises SelectedIndexChanged while the pages are rebuilt, with Tag already empty.
+            RemoveHandler tabBasicInf.SelectedIndexChanged, AddressOf tabBasicInf_SelectedIndexChanged
             _tabPageManager.ChangeTabPageVisible(0, False)
             _tabPageManager.ChangeTabPageVisible(1, False)
             _tabPageManager.ChangeTabPageVisible(2, False)
             _tabPageManager.ChangeTabPageVisible(3, False)
             _tabPageManager.ChangeTabPageVisible(4, False)
             _tabPageManager.ChangeTabPageVisible(5, False)
+            AddHandler tabBasicInf.SelectedIndexChanged, AddressOf tabBasicInf_SelectedIndexChanged
 
             ' The tab control is hidden after its pages, so the next detail opened starts with no
             ' pages visible.

@@ -120,6 +120,14 @@ Partial Public Class frmMain
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Mono begins an edit as soon as Ctrl goes down, and its edit box then takes Ctrl+V from
+    ''' DataGridView_KeyDown. As on .NET, no edit begins while Ctrl alone is held.
+    ''' </summary>
+    Private Sub DataGridView_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles grdShiryoinfo.CellBeginEdit, grdDrawinfo.CellBeginEdit
+        If Control.ModifierKeys = Keys.Control Then e.Cancel = True
+    End Sub
+
     Private Sub grdShisetu_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles grdShisetu.RowEnter
         Try
             ' RowIndex is -1 for the header row, and there is no facility data behind it.
