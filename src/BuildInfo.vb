@@ -22,9 +22,9 @@ Public Class BuildInfo
         End Get
         Set(ByVal value As String)
             If _buildCode <> value.Trim() Then
+                _buildCode = value.Trim()
                 OnPropertyChanged("BuildCode")
             End If
-            _buildCode = value.Trim()
         End Set
     End Property
 
@@ -34,9 +34,9 @@ Public Class BuildInfo
         End Get
         Set(ByVal value As String)
             If _buildName <> value.Trim() Then
+                _buildName = value.Trim()
                 OnPropertyChanged("BuildName")
             End If
-            _buildName = value.Trim()
         End Set
     End Property
 
@@ -46,9 +46,9 @@ Public Class BuildInfo
         End Get
         Set(ByVal value As String)
             If _buildPlace <> value.Trim() Then
+                _buildPlace = value.Trim()
                 OnPropertyChanged("BuildPlace")
             End If
-            _buildPlace = value.Trim()
         End Set
     End Property
 
@@ -58,9 +58,9 @@ Public Class BuildInfo
         End Get
         Set(ByVal value As String)
             If _buildLati <> value.Trim() Then
+                _buildLati = value.Trim()
                 OnPropertyChanged("BuildLati")
             End If
-            _buildLati = value.Trim()
         End Set
     End Property
 
@@ -70,9 +70,9 @@ Public Class BuildInfo
         End Get
         Set(ByVal value As String)
             If _buildLong <> value.Trim() Then
+                _buildLong = value.Trim()
                 OnPropertyChanged("BuildLong")
             End If
-            _buildLong = value.Trim()
         End Set
     End Property
 

@@ -16,14 +16,14 @@ Public Class OrderInfo
             Return _orderCode
         End Get
         Set(value As String)
-            ' The change event is raised before the trimmed value is stored, so a handler that
-            ' reads OrderCode during the event still sees the old value. The comparison uses the
+            ' The trimmed value is stored before the change event is raised, so a handler that
+            ' reads OrderCode during the event sees the new value. The comparison uses the
             ' trimmed value, so a change that only adds spaces raises no event. A Nothing value
             ' throws on Trim.
             If _orderCode <> value.Trim() Then
+                _orderCode = value.Trim
                 OnPropertyChanged("OrderCode")
             End If
-            _orderCode = value.Trim
         End Set
     End Property
 
@@ -32,12 +32,12 @@ Public Class OrderInfo
             Return _orderName
         End Get
         Set(value As String)
-            ' As in OrderCode, the event fires before the field changes, and padding-only changes
+            ' As in OrderCode, the event fires after the field changes, and padding-only changes
             ' raise nothing.
             If _orderName <> value.Trim() Then
+                _orderName = value.Trim
                 OnPropertyChanged("OrderName")
             End If
-            _orderName = value.Trim
         End Set
     End Property
 
@@ -59,9 +59,11 @@ Public Class OrderInfo
     End Sub
 
     Public Function Clone() As OrderInfo
-        ' MemberwiseClone is shallow, so the copy shares _errNumber with the original, and
-        ' Validate on either one overwrites the error numbers that both report.
-        Return DirectCast(MemberwiseClone(), OrderInfo)
+        ' MemberwiseClone is shallow, so the copy gets its own _errNumber; Validate on either one
+        ' leaves the other's error numbers alone.
+        Dim copy As OrderInfo = DirectCast(MemberwiseClone(), OrderInfo)
+        copy._errNumber = New Dictionary(Of String, Short)(_errNumber)
+        Return copy
     End Function
 
     ''' <summary>
@@ -452,10 +454,11 @@ Public Class Utility
         'ソフト名とバージョンを取得
         Dim ver As FileVersionInfo = FileVersionInfo.GetVersionInfo(rgsTxt)
         ' GetVersionInfo above throws FileNotFoundException when the expanded path does not exist.
-        ' The result has the form NAME[file version], with NAME in upper case.
-        Dim filenameWithoutExt As String = System.IO.Path.GetFileNameWithoutExtension(ver.OriginalFilename).ToUpper()
+        ' The result has the form NAME[file version], with NAME in upper case. Without an original
+        ' file name in the version resource, NAME comes from the executable's own name.
+        Dim filenameWithoutExt As String = System.IO.Path.GetFileNameWithoutExtension(If(ver.OriginalFilename, rgsTxt)).ToUpper()
         '戻り文字
-        Return String.Format(String.Format("{0}[{1}]", filenameWithoutExt, ver.FileVersion.ToString))
+        Return String.Format("{0}[{1}]", filenameWithoutExt, ver.FileVersion)
     End Function
 
     Private Shared Function FindAssociatedCommand(fileName As String) As String
@@ -514,10 +517,9 @@ Public Class Utility
     End Function
 
     ''' <summary>
-    ''' Text before the first % is kept, and each %NAME% is replaced by its environment value, which
-    ''' is empty when the variable is undefined. Text after the last closing % is kept. An unmatched
-    ''' % is kept literally with everything after it. With no % at all, the whole input is returned
-    ''' unchanged.
+    ''' Text outside the %NAME% pairs is kept, and each %NAME% is replaced by its environment value,
+    ''' which is empty when the variable is undefined. An unmatched % is kept literally with
+    ''' everything after it. With no % at all, the whole input is returned unchanged.
     ''' </summary>
     Private Shared Function ExpandEnviron(inSource As String) As String
         Dim pos1, pos2 As Integer
@@ -527,9 +529,7 @@ Public Class Utility
             If pos1 = 0 Then
                 Exit Do
             End If
-            If pos2 = 0 Then
-                result = Left(inSource, pos1 - 1)
-            End If
+            result = result & Mid(inSource, pos2 + 1, pos1 - pos2 - 1)
             pos2 = InStr(pos1 + 1, inSource, "%", CompareMethod.Binary)
             If pos2 = 0 Then
                 Exit Do

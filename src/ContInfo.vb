@@ -29,10 +29,12 @@ Public Class ContInfo
     Public Property ContCode As String
         Set(value As String)
             ' The comparison uses the trimmed value, so adding or removing only outer spaces
-            ' raises no notification. The event fires before the field is assigned, and a Nothing
+            ' raises no notification. The event fires after the field is assigned, and a Nothing
             ' value throws on Trim.
-            If _contCode <> value.Trim Then OnPropertyChanged("ContCode")
-            _contCode = value.Trim
+            If _contCode <> value.Trim Then
+                _contCode = value.Trim
+                OnPropertyChanged("ContCode")
+            End If
         End Set
         Get
             Return _contCode
@@ -45,8 +47,10 @@ Public Class ContInfo
     ''' <remarks></remarks>
     Public Property ContName As String
         Set(value As String)
-            If _contName <> value.Trim Then OnPropertyChanged("ContName")
-            _contName = value.Trim
+            If _contName <> value.Trim Then
+                _contName = value.Trim
+                OnPropertyChanged("ContName")
+            End If
         End Set
         Get
             Return _contName
@@ -84,9 +88,11 @@ Public Class ContInfo
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function Clone() As ContInfo
-        ' MemberwiseClone is shallow, so the copy shares _errNumber with the original. Validating
-        ' either one changes the error numbers both report.
-        Return CType(MyBase.MemberwiseClone(), ContInfo)
+        ' MemberwiseClone is shallow, so the copy gets its own _errNumber. Validating either one
+        ' leaves the other's error numbers alone.
+        Dim copy As ContInfo = CType(MyBase.MemberwiseClone(), ContInfo)
+        copy._errNumber = New Dictionary(Of String, Short)(_errNumber)
+        Return copy
     End Function
 
     ''' <summary>

@@ -52,14 +52,17 @@ Public Class Drawing
     End Sub
 
     ''' <summary>
-    ''' Copies only the file info and clones of the entries. _xml and _rootPath stay unset, and the
-    ''' backup stays empty, so CancelEdit on the copy leaves no entries.
+    ''' Copies the root path, the file info and clones of the entries, and backs the copy up, so
+    ''' CancelEdit on the copy returns to the copied entries.
     ''' </summary>
     Public Sub New(ByVal source As Drawing)
+        _xml = New XmlDoc
+        _rootPath = source.RootPath
         Me._fileInfo = source.FileInfo.Clone
         For i = 0 To source.DrawData.Count - 1
             Me._drawingData.Add(source.DrawData(i).Clone)
         Next
+        Call AcceptEdit()
     End Sub
 #End Region
 
@@ -151,7 +154,8 @@ Public Class Drawing
         Dim idx1 As Short = 0
 
         ' The loop ends when no child is left, or only once all three limit flags are set. flgg
-        ' and flgh are never reset, so after one entry hits a limit, later entries skip that part.
+        ' is cleared for each entry; flgh is never reset, so after one entry hits the 予備 limit,
+        ' later entries skip it (and the read fails).
         While _xml.MoveToChildNode("図面情報", idx1)
             If _drawingData.Count - 1 < idx1 Then
                 _drawingData.Add(New DrawingInfo)
@@ -202,6 +206,7 @@ Public Class Drawing
 
             Dim idx2 As Short = 0
 
+            flgg = False
             If flgg = False Then
                 While _xml.MoveToChildNode("図面オリジナルファイル情報", idx2)
                     If _drawingData.Item(idx1).OriginalData.Count - 1 < idx2 Then
@@ -670,7 +675,7 @@ Public Class Drawing
     Public Sub LoadFileNames(ByVal targetpath As String)
         Dim Path As String = System.IO.Path.Combine(targetpath, _
                                                      _fileInfo.FolderName)
-        Dim reg = ".*[(\.P21)(\.PDF)(\.XMF)]$"
+        Dim reg = ".*(\.P21|\.PDF|\.XMF)$"
         If Directory.Exists(Path) Then
             If _fileNames Is Nothing Then
                 _fileNames = GetFileNames(Path, reg)

@@ -35,8 +35,10 @@ Public Class DrawingInfo
             ' A change is raised only when the trimmed value differs, so re-entering the same text
             ' with extra spaces raises nothing. A Nothing value throws here because Trim is called
             ' on it.
-            If _drawName <> value.Trim Then OnPropertyChanged("DrawName")
-            _drawName = value.Trim
+            If _drawName <> value.Trim Then
+                _drawName = value.Trim
+                OnPropertyChanged("DrawName")
+            End If
         End Set
     End Property
     Public Property DrawKind As String
@@ -44,8 +46,10 @@ Public Class DrawingInfo
             Return _drawKind
         End Get
         Set(value As String)
-            If _drawKind <> value.Trim Then OnPropertyChanged("DrawKind")
-            _drawKind = value.Trim
+            If _drawKind <> value.Trim Then
+                _drawKind = value.Trim
+                OnPropertyChanged("DrawKind")
+            End If
         End Set
     End Property
     Public Property DrawFloor As String
@@ -53,8 +57,10 @@ Public Class DrawingInfo
             Return _drawFloor
         End Get
         Set(value As String)
-            If _drawFloor <> value.Trim Then OnPropertyChanged("DrawFloor")
-            _drawFloor = value.Trim
+            If _drawFloor <> value.Trim Then
+                _drawFloor = value.Trim
+                OnPropertyChanged("DrawFloor")
+            End If
         End Set
     End Property
     Public Property DrawNum As String
@@ -62,8 +68,10 @@ Public Class DrawingInfo
             Return _drawNum
         End Get
         Set(value As String)
-            If _drawNum <> value.Trim Then OnPropertyChanged("DrawNum")
-            _drawNum = value.Trim
+            If _drawNum <> value.Trim Then
+                _drawNum = value.Trim
+                OnPropertyChanged("DrawNum")
+            End If
         End Set
     End Property
     Public Property DrawNo As String
@@ -71,8 +79,10 @@ Public Class DrawingInfo
             Return _drawNo
         End Get
         Set(value As String)
-            If _drawNo <> value.Trim Then OnPropertyChanged("DrawNo")
-            _drawNo = value.Trim
+            If _drawNo <> value.Trim Then
+                _drawNo = value.Trim
+                OnPropertyChanged("DrawNo")
+            End If
         End Set
     End Property
     Public Property DrawScale As String
@@ -80,8 +90,10 @@ Public Class DrawingInfo
             Return _drawScale
         End Get
         Set(value As String)
-            If _drawScale <> value.Trim Then OnPropertyChanged("DrawScale")
-            _drawScale = value.Trim
+            If _drawScale <> value.Trim Then
+                _drawScale = value.Trim
+                OnPropertyChanged("DrawScale")
+            End If
         End Set
     End Property
     Public Property DrawInstCode As String
@@ -89,8 +101,10 @@ Public Class DrawingInfo
             Return _drawInstCode
         End Get
         Set(value As String)
-            If _drawInstCode <> value.Trim Then OnPropertyChanged("DrawInstCode")
-            _drawInstCode = value.Trim
+            If _drawInstCode <> value.Trim Then
+                _drawInstCode = value.Trim
+                OnPropertyChanged("DrawInstCode")
+            End If
         End Set
     End Property
     Public Property DrawBuildCode As String
@@ -98,8 +112,10 @@ Public Class DrawingInfo
             Return _drawBuildCode
         End Get
         Set(value As String)
-            If _drawBuildCode <> value.Trim Then OnPropertyChanged("DrawBuildCode")
-            _drawBuildCode = value.Trim
+            If _drawBuildCode <> value.Trim Then
+                _drawBuildCode = value.Trim
+                OnPropertyChanged("DrawBuildCode")
+            End If
         End Set
     End Property
     Public Property DrawConstKind As String
@@ -107,8 +123,10 @@ Public Class DrawingInfo
             Return _drawConstKind
         End Get
         Set(value As String)
-            If _drawConstKind <> value.Trim Then OnPropertyChanged("DrawConstKind")
-            _drawConstKind = value.Trim
+            If _drawConstKind <> value.Trim Then
+                _drawConstKind = value.Trim
+                OnPropertyChanged("DrawConstKind")
+            End If
         End Set
     End Property
     Public Property DrawExist As String
@@ -116,8 +134,10 @@ Public Class DrawingInfo
             Return _drawExist
         End Get
         Set(value As String)
-            If _drawExist <> value.Trim Then OnPropertyChanged("DrawExist")
-            _drawExist = value.Trim
+            If _drawExist <> value.Trim Then
+                _drawExist = value.Trim
+                OnPropertyChanged("DrawExist")
+            End If
         End Set
     End Property
 
@@ -126,8 +146,10 @@ Public Class DrawingInfo
             Return _drawFile
         End Get
         Set(value As String)
-            If _drawFile <> value.Trim Then OnPropertyChanged("DrawFile")
-            _drawFile = value.Trim
+            If _drawFile <> value.Trim Then
+                _drawFile = value.Trim
+                OnPropertyChanged("DrawFile")
+            End If
         End Set
     End Property
 
@@ -303,14 +325,14 @@ Public Class DrawingInfo
         ' 原本ファイル情報の妥当性チェック
         For i As Integer = 0 To OriginalData.Count - 1
             Dim rtCode As Int16 = CType(OriginalData(i).Validate(info, chkRlt, fileNamesOrg), Int16)
-            If rtCode Then bRtn = False
+            If rtCode = 0 Then bRtn = False
         Next
 
         ' 他メニューイ情報の妥当性チェック
         Dim rtCode2 As Int16 = CType(Other.Validate(chkRlt), Int16)
-        If rtCode2 Then bRtn = False
+        If rtCode2 = 0 Then bRtn = False
 
-        Return CType(rtCode2, Boolean)
+        Return bRtn
 
     End Function
 

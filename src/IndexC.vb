@@ -66,11 +66,13 @@ Public Class IndexC
     '   機能　　：コピーコンストラクタ
     '------------------------------------------------------------------------------
     Public Sub New(source As IndexC)
-        ' Only the file info and the works data are cloned. _xml, _rootPath, _hash and _checked
-        ' stay unset, and no snapshot is taken. Saved, FolderExists and ReadXml need an object
-        ' built with a root path, and AcceptEdit should be called before CancelEdit.
+        ' The file info and the works data are cloned, the root path is taken over and the copy is
+        ' the snapshot for CancelEdit. _hash and _checked stay unset.
+        _xml = New XmlDoc
+        _rootPath = source._rootPath
         _fileInfo = source.FileInfo.Clone
         _constData = source.ConstData.Clone
+        AcceptEdit()
     End Sub
 
     '------------------------------------------------------------------------------

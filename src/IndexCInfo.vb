@@ -17,12 +17,14 @@ Public Class IndexCInfo
         End Get
         Set(ByVal Value As String)
             ' Every setter in this class follows this pattern. Value.Trim() throws
-            ' NullReferenceException when Nothing is assigned. The event is raised before the
-            ' field is stored, so a handler that reads the property during the event still sees
-            ' the old value. A new value that differs only by leading or trailing spaces raises no
+            ' NullReferenceException when Nothing is assigned. The event is raised after the
+            ' field is stored, so a handler that reads the property during the event sees the
+            ' new value. A new value that differs only by leading or trailing spaces raises no
             ' event, e.g. assigning "A1 " over "A1".
-            If _mediaNo <> Value.Trim() Then Me.OnPropertyChanged("MediaNo")
-            _mediaNo = Value.Trim()
+            If _mediaNo <> Value.Trim() Then
+                _mediaNo = Value.Trim()
+                Me.OnPropertyChanged("MediaNo")
+            End If
         End Set
     End Property
     '2006.06.20 電子納品対応 メディア数取得　END
@@ -38,8 +40,10 @@ Public Class IndexCInfo
             Return _mediaNum
         End Get
         Set(ByVal Value As String)
-            If _mediaNum <> Value.Trim() Then Me.OnPropertyChanged("MediaNum")
-            _mediaNum = Value.Trim()
+            If _mediaNum <> Value.Trim() Then
+                _mediaNum = Value.Trim()
+                Me.OnPropertyChanged("MediaNum")
+            End If
         End Set
     End Property
 
@@ -54,8 +58,10 @@ Public Class IndexCInfo
             Return _mediaKind
         End Get
         Set(ByVal Value As String)
-            If _mediaKind <> Value.Trim() Then Me.OnPropertyChanged("MediaKind")
-            _mediaKind = Value.Trim()
+            If _mediaKind <> Value.Trim() Then
+                _mediaKind = Value.Trim()
+                Me.OnPropertyChanged("MediaKind")
+            End If
         End Set
     End Property
 
@@ -69,8 +75,10 @@ Public Class IndexCInfo
             Return _mediaFormat
         End Get
         Set(ByVal Value As String)
-            If _mediaFormat <> Value.Trim() Then Me.OnPropertyChanged("MediaFormat")
-            _mediaFormat = Value.Trim()
+            If _mediaFormat <> Value.Trim() Then
+                _mediaFormat = Value.Trim()
+                Me.OnPropertyChanged("MediaFormat")
+            End If
         End Set
     End Property
     '2017.08.26 メディア種別 END
@@ -87,8 +95,10 @@ Public Class IndexCInfo
             Return _planFolder
         End Get
         Set(ByVal Value As String)
-            If _planFolder <> Value.Trim() Then Me.OnPropertyChanged("PlanFolder")
-            _planFolder = Value.Trim()
+            If _planFolder <> Value.Trim() Then
+                _planFolder = Value.Trim()
+                Me.OnPropertyChanged("PlanFolder")
+            End If
         End Set
     End Property
 
@@ -102,8 +112,10 @@ Public Class IndexCInfo
             Return _planOriginal
         End Get
         Set(ByVal Value As String)
-            If _planOriginal <> Value.Trim() Then Me.OnPropertyChanged("PlanOriginal")
-            _planOriginal = Value.Trim()
+            If _planOriginal <> Value.Trim() Then
+                _planOriginal = Value.Trim()
+                Me.OnPropertyChanged("PlanOriginal")
+            End If
         End Set
     End Property
 
@@ -118,8 +130,10 @@ Public Class IndexCInfo
             Return _scheFolder
         End Get
         Set(ByVal Value As String)
-            If _scheFolder <> Value.Trim() Then Me.OnPropertyChanged("ScheFolder")
-            _scheFolder = Value.Trim()
+            If _scheFolder <> Value.Trim() Then
+                _scheFolder = Value.Trim()
+                Me.OnPropertyChanged("ScheFolder")
+            End If
         End Set
     End Property
 
@@ -133,8 +147,10 @@ Public Class IndexCInfo
             Return _scheOriginal
         End Get
         Set(ByVal Value As String)
-            If _scheOriginal <> Value.Trim() Then Me.OnPropertyChanged("ScheOriginal")
-            _scheOriginal = Value.Trim()
+            If _scheOriginal <> Value.Trim() Then
+                _scheOriginal = Value.Trim()
+                Me.OnPropertyChanged("ScheOriginal")
+            End If
         End Set
     End Property
 
@@ -149,8 +165,10 @@ Public Class IndexCInfo
             Return _meetFolder
         End Get
         Set(ByVal Value As String)
-            If _meetFolder <> Value.Trim() Then Me.OnPropertyChanged("MeetFolder")
-            _meetFolder = Value.Trim()
+            If _meetFolder <> Value.Trim() Then
+                _meetFolder = Value.Trim()
+                Me.OnPropertyChanged("MeetFolder")
+            End If
         End Set
     End Property
 
@@ -164,8 +182,10 @@ Public Class IndexCInfo
             Return _meetOriginal
         End Get
         Set(ByVal Value As String)
-            If _meetOriginal <> Value.Trim() Then Me.OnPropertyChanged("MeetOriginal")
-            _meetOriginal = Value.Trim()
+            If _meetOriginal <> Value.Trim() Then
+                _meetOriginal = Value.Trim()
+                Me.OnPropertyChanged("MeetOriginal")
+            End If
         End Set
     End Property
 
@@ -180,8 +200,10 @@ Public Class IndexCInfo
             Return _mateFolder
         End Get
         Set(ByVal Value As String)
-            If _mateFolder <> Value.Trim() Then Me.OnPropertyChanged("MateFolder")
-            _mateFolder = Value.Trim()
+            If _mateFolder <> Value.Trim() Then
+                _mateFolder = Value.Trim()
+                Me.OnPropertyChanged("MateFolder")
+            End If
         End Set
     End Property
     ''' <summary>
@@ -194,8 +216,10 @@ Public Class IndexCInfo
             Return _mateOriginal
         End Get
         Set(ByVal Value As String)
-            If _mateOriginal <> Value.Trim() Then Me.OnPropertyChanged("MateOriginal")
-            _mateOriginal = Value.Trim()
+            If _mateOriginal <> Value.Trim() Then
+                _mateOriginal = Value.Trim()
+                Me.OnPropertyChanged("MateOriginal")
+            End If
         End Set
     End Property
 
@@ -210,8 +234,10 @@ Public Class IndexCInfo
             Return _procFolder
         End Get
         Set(ByVal Value As String)
-            If _procFolder <> Value.Trim() Then Me.OnPropertyChanged("ProcFolder")
-            _procFolder = Value.Trim()
+            If _procFolder <> Value.Trim() Then
+                _procFolder = Value.Trim()
+                Me.OnPropertyChanged("ProcFolder")
+            End If
         End Set
     End Property
 
@@ -225,8 +251,10 @@ Public Class IndexCInfo
             Return _procOriginal
         End Get
         Set(ByVal Value As String)
-            If _procOriginal <> Value.Trim() Then Me.OnPropertyChanged("ProcOriginal")
-            _procOriginal = Value.Trim()
+            If _procOriginal <> Value.Trim() Then
+                _procOriginal = Value.Trim()
+                Me.OnPropertyChanged("ProcOriginal")
+            End If
         End Set
     End Property
 
@@ -240,8 +268,10 @@ Public Class IndexCInfo
             Return _inspFolder
         End Get
         Set(ByVal Value As String)
-            If _inspFolder <> Value.Trim() Then Me.OnPropertyChanged("InspFolder")
-            _inspFolder = Value.Trim()
+            If _inspFolder <> Value.Trim() Then
+                _inspFolder = Value.Trim()
+                Me.OnPropertyChanged("InspFolder")
+            End If
         End Set
     End Property
 
@@ -255,8 +285,10 @@ Public Class IndexCInfo
             Return _inspOriginal
         End Get
         Set(ByVal Value As String)
-            If _inspOriginal <> Value.Trim() Then Me.OnPropertyChanged("InspOriginal")
-            _inspOriginal = Value.Trim()
+            If _inspOriginal <> Value.Trim() Then
+                _inspOriginal = Value.Trim()
+                Me.OnPropertyChanged("InspOriginal")
+            End If
         End Set
     End Property
 
@@ -271,8 +303,10 @@ Public Class IndexCInfo
             Return _salvFolder
         End Get
         Set(ByVal Value As String)
-            If _salvFolder <> Value.Trim() Then Me.OnPropertyChanged("SalvFolder")
-            _salvFolder = Value.Trim()
+            If _salvFolder <> Value.Trim() Then
+                _salvFolder = Value.Trim()
+                Me.OnPropertyChanged("SalvFolder")
+            End If
         End Set
     End Property
     ''' <summary>
@@ -285,8 +319,10 @@ Public Class IndexCInfo
             Return _salvOriginal
         End Get
         Set(ByVal Value As String)
-            If _salvOriginal <> Value.Trim() Then Me.OnPropertyChanged("SalvOriginal")
-            _salvOriginal = Value.Trim()
+            If _salvOriginal <> Value.Trim() Then
+                _salvOriginal = Value.Trim()
+                Me.OnPropertyChanged("SalvOriginal")
+            End If
         End Set
     End Property
     '1.0.3 2006.11.22 都市機構要領対応 END
@@ -303,8 +339,10 @@ Public Class IndexCInfo
             Return _drawFolder
         End Get
         Set(ByVal Value As String)
-            If _drawFolder <> Value.Trim() Then Me.OnPropertyChanged("DrawFolder")
-            _drawFolder = Value.Trim()
+            If _drawFolder <> Value.Trim() Then
+                _drawFolder = Value.Trim()
+                Me.OnPropertyChanged("DrawFolder")
+            End If
         End Set
     End Property
 
@@ -318,8 +356,10 @@ Public Class IndexCInfo
             Return _drawOriginal
         End Get
         Set(ByVal Value As String)
-            If _drawOriginal <> Value.Trim() Then Me.OnPropertyChanged("DrawOriginal")
-            _drawOriginal = Value.Trim()
+            If _drawOriginal <> Value.Trim() Then
+                _drawOriginal = Value.Trim()
+                Me.OnPropertyChanged("DrawOriginal")
+            End If
         End Set
     End Property
     ''' <summary>
@@ -332,8 +372,10 @@ Public Class IndexCInfo
             Return _mainFolder
         End Get
         Set(ByVal Value As String)
-            If _mainFolder <> Value.Trim() Then Me.OnPropertyChanged("MainFolder")
-            _mainFolder = Value.Trim()
+            If _mainFolder <> Value.Trim() Then
+                _mainFolder = Value.Trim()
+                Me.OnPropertyChanged("MainFolder")
+            End If
         End Set
     End Property
 
@@ -347,8 +389,10 @@ Public Class IndexCInfo
             Return _mainOriginal
         End Get
         Set(ByVal Value As String)
-            If _mainOriginal <> Value.Trim() Then Me.OnPropertyChanged("MainOriginal")
-            _mainOriginal = Value.Trim()
+            If _mainOriginal <> Value.Trim() Then
+                _mainOriginal = Value.Trim()
+                Me.OnPropertyChanged("MainOriginal")
+            End If
         End Set
     End Property
 
@@ -362,8 +406,10 @@ Public Class IndexCInfo
             Return _othrFolder
         End Get
         Set(ByVal Value As String)
-            If _othrFolder <> Value.Trim() Then Me.OnPropertyChanged("OthrFolder")
-            _othrFolder = Value.Trim()
+            If _othrFolder <> Value.Trim() Then
+                _othrFolder = Value.Trim()
+                Me.OnPropertyChanged("OthrFolder")
+            End If
         End Set
     End Property
 
@@ -377,8 +423,10 @@ Public Class IndexCInfo
             Return _othrOriginal
         End Get
         Set(ByVal Value As String)
-            If _othrOriginal <> Value.Trim() Then Me.OnPropertyChanged("OthrOriginal")
-            _othrOriginal = Value.Trim()
+            If _othrOriginal <> Value.Trim() Then
+                _othrOriginal = Value.Trim()
+                Me.OnPropertyChanged("OthrOriginal")
+            End If
         End Set
     End Property
 
@@ -393,8 +441,10 @@ Public Class IndexCInfo
             Return _constNo
         End Get
         Set(ByVal Value As String)
-            If _constNo <> Value.Trim() Then Me.OnPropertyChanged("ConstNo")
-            _constNo = Value.Trim()
+            If _constNo <> Value.Trim() Then
+                _constNo = Value.Trim()
+                Me.OnPropertyChanged("ConstNo")
+            End If
         End Set
     End Property
 
@@ -404,8 +454,10 @@ Public Class IndexCInfo
             Return _constName
         End Get
         Set(ByVal Value As String)
-            If _constName <> Value.Trim() Then Me.OnPropertyChanged("ConstName")
-            _constName = Value.Trim()
+            If _constName <> Value.Trim() Then
+                _constName = Value.Trim()
+                Me.OnPropertyChanged("ConstName")
+            End If
         End Set
     End Property
 
@@ -415,8 +467,10 @@ Public Class IndexCInfo
             Return _constField
         End Get
         Set(ByVal Value As String)
-            If _constField <> Value.Trim() Then Me.OnPropertyChanged("ConstField")
-            _constField = Value.Trim()
+            If _constField <> Value.Trim() Then
+                _constField = Value.Trim()
+                Me.OnPropertyChanged("ConstField")
+            End If
         End Set
     End Property
 
@@ -427,8 +481,10 @@ Public Class IndexCInfo
             Return _constIndustry
         End Get
         Set(ByVal Value As String)
-            If _constIndustry <> Value.Trim() Then Me.OnPropertyChanged("ConstIndustry")
-            _constIndustry = Value.Trim()
+            If _constIndustry <> Value.Trim() Then
+                _constIndustry = Value.Trim()
+                Me.OnPropertyChanged("ConstIndustry")
+            End If
         End Set
     End Property
 
@@ -438,8 +494,10 @@ Public Class IndexCInfo
             Return _constKind
         End Get
         Set(ByVal Value As String)
-            If _constKind <> Value.Trim() Then Me.OnPropertyChanged("ConstKind")
-            _constKind = Value.Trim()
+            If _constKind <> Value.Trim() Then
+                _constKind = Value.Trim()
+                Me.OnPropertyChanged("ConstKind")
+            End If
         End Set
     End Property
 
@@ -449,8 +507,10 @@ Public Class IndexCInfo
             Return _constForm
         End Get
         Set(ByVal Value As String)
-            If _constForm <> Value.Trim() Then Me.OnPropertyChanged("ConstForm")
-            _constForm = Value.Trim()
+            If _constForm <> Value.Trim() Then
+                _constForm = Value.Trim()
+                Me.OnPropertyChanged("ConstForm")
+            End If
         End Set
     End Property
 
@@ -460,8 +520,10 @@ Public Class IndexCInfo
             Return _constMoney
         End Get
         Set(ByVal Value As String)
-            If _constMoney <> Value.Trim() Then Me.OnPropertyChanged("ConstMoney")
-            _constMoney = Value.Trim()
+            If _constMoney <> Value.Trim() Then
+                _constMoney = Value.Trim()
+                Me.OnPropertyChanged("ConstMoney")
+            End If
         End Set
     End Property
 
@@ -478,9 +540,9 @@ Public Class IndexCInfo
         End Get
         Set(ByVal Value As String)
             If _constStart <> Value.Trim() Then
+                _constStart = Value.Trim()
                 Me.OnPropertyChanged("ConstStart")
             End If
-            _constStart = Value.Trim()
         End Set
     End Property
 
@@ -490,8 +552,10 @@ Public Class IndexCInfo
             Return _constEnd
         End Get
         Set(ByVal Value As String)
-            If _constEnd <> Value.Trim() Then Me.OnPropertyChanged("ConstEnd")
-            _constEnd = Value.Trim()
+            If _constEnd <> Value.Trim() Then
+                _constEnd = Value.Trim()
+                Me.OnPropertyChanged("ConstEnd")
+            End If
         End Set
     End Property
 
@@ -501,8 +565,10 @@ Public Class IndexCInfo
             Return _constContent
         End Get
         Set(ByVal Value As String)
-            If _constContent <> Value.Trim() Then Me.OnPropertyChanged("ConstContent")
-            _constContent = Value.Trim()
+            If _constContent <> Value.Trim() Then
+                _constContent = Value.Trim()
+                Me.OnPropertyChanged("ConstContent")
+            End If
         End Set
     End Property
 
@@ -688,11 +754,11 @@ Public Class IndexCInfo
     ''' </summary>
     Public Function Clone() As IndexCInfo
 
-        ' MemberwiseClone makes a shallow copy. The child objects are replaced below, but
-        ' _errNumber is not, so the clone and the original share one error dictionary. Validating
-        ' either one changes what GetErrorNumber and GetErrorInfo report for both. String fields
+        ' MemberwiseClone makes a shallow copy. The child objects and _errNumber are replaced
+        ' below, so validating either one leaves what the other reports alone. String fields
         ' need no copy because strings are immutable.
         Dim obj As IndexCInfo = CType(Me.MemberwiseClone(), IndexCInfo)
+        obj._errNumber = New Dictionary(Of String, Short)(_errNumber)
 
         Dim odate As New OrderInfo
         odate = obj.OrderData.Clone()
@@ -835,9 +901,12 @@ Public Class IndexCInfo
 
         Next
 
-        ' Order and contract data add their own errors to chkRlt.
+        ' Order and contract data add their own errors to chkRlt. The child Validate calls return
+        ' a Boolean, stored in checkResult as -1 (True, valid) or 0 (False, invalid).
         checkResult = OrderData.Validate(info, chkRlt)
+        If checkResult = 0 Then st = False
         checkResult = ContData.Validate(info, chkRlt)
+        If checkResult = 0 Then st = False
         Dim tabi As Integer = 0
 
         ' tabi counts the entries that hold values, and decides whether the first entry must be
@@ -846,7 +915,7 @@ Public Class IndexCInfo
 
             If neuInst.HasValues Then tabi += 1
             checkResult = neuInst.Validate(info, chkRlt)
-            If checkResult <> 0 Then
+            If checkResult = 0 Then
                 st = False
             End If
 
@@ -859,7 +928,7 @@ Public Class IndexCInfo
                     otC += 1
                 End If
                 checkResult = neuBuild.Validate(info, chkRlt)
-                If checkResult <> 0 Then
+                If checkResult = 0 Then
                     st = False
                 End If
 
@@ -869,26 +938,26 @@ Public Class IndexCInfo
             ' checked again with the third argument True, so BuildData must hold at least one
             ' item. Both sides of And are always evaluated, because And does not short-circuit.
             If neuInst.HasValues And otC = 0 Then
-                neuInst.BuildData.Item(0).Validate(info, chkRlt, True)
+                If Not neuInst.BuildData.Item(0).Validate(info, chkRlt, True) Then st = False
             End If
 
         Next
 
-        ' This runs only when no InstInfo holds values. It needs at least one item in InstData and
-        ' at least one BuildInfo in the first one, since Item(0) on an empty list throws. The
-        ' first entry and its first building are then checked again with the third argument True.
-        If tabi = 0 Then
-            InstData.Item(0).Validate(info, chkRlt, True)
-            InstData.Item(0).BuildData.Item(0).Validate(info, chkRlt, True)
+        ' This runs only when no InstInfo holds values and InstData has an item. It needs at least
+        ' one BuildInfo in the first one, since Item(0) on an empty list throws. The first entry
+        ' and its first building are then checked again with the third argument True.
+        If tabi = 0 AndAlso InstData.Count > 0 Then
+            If Not InstData.Item(0).Validate(info, chkRlt, True) Then st = False
+            If Not InstData.Item(0).BuildData.Item(0).Validate(info, chkRlt, True) Then st = False
         End If
 
         ' Other is checked against chkRlt only, without info.
         checkResult = Other.Validate(chkRlt)
-        If checkResult <> 0 Then
+        If checkResult = 0 Then
             st = False
         End If
 
-        Return Not (checkResult = 0)
+        Return st
 
     End Function
 

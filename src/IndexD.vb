@@ -78,10 +78,14 @@ Public Class IndexD
     ''' -　source:Copy元インスタンス
     ''' </remarks>
     Public Sub New(ByVal source As IndexD)
+        _xml = New XmlDoc
+        _rootPath = source._rootPath
         'クローン作成(COPY)
         _fileInfo = source.FileInfo.Clone
         '業務データの内容をコピー
         _gyomuData = source.GyomuData.Clone
+        'コピーした状態をバックアップ
+        Me.AcceptEdit()
     End Sub
 
     ''' <summary>XMLデータが存在するか確認 </summary>

@@ -44,9 +44,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _mediaNo <> value.Trim() Then
+                _mediaNo = value.Trim()
                 OnPropertyChanged("MediaNo")
             End If
-            _mediaNo = value.Trim()
         End Set
     End Property
 
@@ -56,9 +56,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _mediaNum <> value.Trim() Then
+                _mediaNum = value.Trim()
                 OnPropertyChanged("MediaNum")
             End If
-            _mediaNum = value.Trim()
         End Set
     End Property
 
@@ -68,9 +68,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _mediaKind <> value.Trim() Then
+                _mediaKind = value.Trim()
                 OnPropertyChanged("MediaKind")
             End If
-            _mediaKind = value.Trim()
         End Set
     End Property
 
@@ -80,9 +80,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _mediaFormat <> value.Trim() Then
+                _mediaFormat = value.Trim()
                 OnPropertyChanged("MediaFormat")
             End If
-            _mediaFormat = value.Trim()
         End Set
     End Property
 
@@ -92,9 +92,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _reportFolder <> value.Trim() Then
+                _reportFolder = value.Trim()
                 OnPropertyChanged("ReportFolder")
             End If
-            _reportFolder = value.Trim()
         End Set
     End Property
 
@@ -104,9 +104,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _reportOriginal <> value.Trim() Then
+                _reportOriginal = value.Trim()
                 OnPropertyChanged("ReportOriginal")
             End If
-            _reportOriginal = value.Trim()
         End Set
     End Property
 
@@ -116,9 +116,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _drawFolder <> value.Trim() Then
+                _drawFolder = value.Trim()
                 OnPropertyChanged("DrawFolder")
             End If
-            _drawFolder = value.Trim()
         End Set
     End Property
 
@@ -128,9 +128,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _drawOriginal <> value.Trim() Then
+                _drawOriginal = value.Trim()
                 OnPropertyChanged("DrawOriginal")
             End If
-            _drawOriginal = value.Trim()
         End Set
     End Property
 
@@ -140,9 +140,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _businessCode <> value.Trim() Then
+                _businessCode = value.Trim()
                 OnPropertyChanged("BusinessCode")
             End If
-            _businessCode = value.Trim()
         End Set
     End Property
 
@@ -152,9 +152,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _businessName <> value.Trim() Then
+                _businessName = value.Trim()
                 OnPropertyChanged("BusinessName")
             End If
-            _businessName = value.Trim()
         End Set
     End Property
 
@@ -164,9 +164,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _businessKind <> value.Trim() Then
+                _businessKind = value.Trim()
                 OnPropertyChanged("BusinessKind")
             End If
-            _businessKind = value.Trim()
         End Set
     End Property
 
@@ -176,9 +176,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _contractPrice <> value.Trim() Then
+                _contractPrice = value.Trim()
                 OnPropertyChanged("ContractPrice")
             End If
-            _contractPrice = value.Trim()
         End Set
     End Property
 
@@ -188,9 +188,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _periodStart <> value.Trim() Then
+                _periodStart = value.Trim()
                 OnPropertyChanged("PeriodStart")
             End If
-            _periodStart = value.Trim()
         End Set
     End Property
 
@@ -200,9 +200,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _periodEnd <> value.Trim() Then
+                _periodEnd = value.Trim()
                 OnPropertyChanged("PeriodEnd")
             End If
-            _periodEnd = value.Trim()
         End Set
     End Property
 
@@ -212,9 +212,9 @@ Public Class IndexDInfo
         End Get
         Set(ByVal value As String)
             If _freeField <> value.Trim() Then
+                _freeField = value.Trim()
                 OnPropertyChanged("FreeField")
             End If
-            _freeField = value.Trim()
         End Set
     End Property
 
@@ -291,6 +291,7 @@ skip1:
     Public Function Clone() As IndexDInfo
         Dim newObj As IndexDInfo
         newObj = DirectCast(MemberwiseClone, IndexDInfo) '自身の複製を代入
+        newObj._errNumber = New Dictionary(Of String, Short)(_errNumber)
 
         '業務情報クラスもコピーする
         Dim newOrderData As OrderInfo
@@ -388,11 +389,13 @@ skip1:
 
         Next
 
-        '業務情報
+        '業務情報 (子の Validate は Boolean を返すので、retVal は -1:正常 0:異常)
         retVal = OrderData.Validate(info, chkRlt)
+        If retVal = 0 Then isValid = False
 
         ' 契約情報
         retVal = ContData.Validate(info, chkRlt)
+        If retVal = 0 Then isValid = False
 
         Dim iKariInstCount = 0 '入力した施設数
         Dim iKariKousaCount = 0 '入力した工作物数
@@ -403,7 +406,7 @@ skip1:
             If inst.HasValues Then iKariInstCount += 1
 
             retVal = inst.Validate(info, chkRlt)
-            If retVal <> 0 Then
+            If retVal = 0 Then
                 isValid = False
             End If
 
@@ -412,31 +415,31 @@ skip1:
             For Each BuildData As BuildInfo In inst.BuildData
                 If BuildData.HasValues Then iKariKousaCount += 1
                 retVal = BuildData.Validate(info, chkRlt)
-                If retVal <> 0 Then
+                If retVal = 0 Then
                     isValid = False
                 End If
             Next
 
             '施設データが入力されているのに工作物がない場合(細則第51条)
             If inst.HasValues And iKariKousaCount = 0 Then
-                inst.BuildData(0).Validate(info, chkRlt, True)
+                If Not inst.BuildData(0).Validate(info, chkRlt, True) Then isValid = False
             End If
         Next
 
-        If (iKariInstCount = 0) Then  '施設入力が無いとき
+        If (iKariInstCount = 0) AndAlso InstData.Count > 0 Then  '施設入力が無いとき
             ' 施設データを必須入力にする(細則第47条)
-            InstData(0).Validate(info, chkRlt, True)
+            If Not InstData(0).Validate(info, chkRlt, True) Then isValid = False
             ' 工作物データも必須入力(第49条)
-            InstData(0).BuildData(0).Validate(info, chkRlt, True)
+            If Not InstData(0).BuildData(0).Validate(info, chkRlt, True) Then isValid = False
         End If
 
         ' 特記事項
         retVal = Other.Validate(chkRlt)
-        If retVal <> 0 Then
+        If retVal = 0 Then
             isValid = False
         End If
 
-        Return retVal <> 0
+        Return isValid
     End Function
 
     Public Overrides Function GetErrorNumber(ByVal name As String) As Short

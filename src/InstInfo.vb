@@ -22,9 +22,9 @@ Public Class InstInfo
         End Get
         Set(ByVal value As String)
             If _instCode <> value.Trim() Then
+                _instCode = value.Trim()
                 OnPropertyChanged("InstCode")
             End If
-            _instCode = value.Trim()
         End Set
     End Property
 
@@ -34,9 +34,9 @@ Public Class InstInfo
         End Get
         Set(ByVal value As String)
             If _instName <> value.Trim() Then
+                _instName = value.Trim()
                 OnPropertyChanged("InstName")
             End If
-            _instName = value.Trim()
         End Set
     End Property
 
@@ -46,9 +46,9 @@ Public Class InstInfo
         End Get
         Set(ByVal value As String)
             If _instLati <> value.Trim() Then
+                _instLati = value.Trim()
                 OnPropertyChanged("InstLati")
             End If
-            _instLati = value.Trim()
         End Set
     End Property
 
@@ -58,9 +58,9 @@ Public Class InstInfo
         End Get
         Set(ByVal value As String)
             If _instLong <> value.Trim() Then
+                _instLong = value.Trim()
                 OnPropertyChanged("InstLong")
             End If
-            _instLong = value.Trim()
         End Set
     End Property
 
@@ -109,6 +109,7 @@ skip1:
     Public Function Clone() As InstInfo
         Dim newObj As InstInfo
         newObj = DirectCast(MemberwiseClone, InstInfo) '自身の複製を代入
+        newObj._errNumber = New Dictionary(Of String, Short)(_errNumber)
 
         Dim newBuildData As BindingListExt(Of BuildInfo)
         newBuildData = New BindingListExt(Of BuildInfo)

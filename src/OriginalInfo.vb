@@ -12,11 +12,11 @@ Public Class OriginalInfo
     Public Property FileName() As String
         Set(ByVal value As String)
             ' The value must not be Nothing, because Trim is called on it. The change notification
-            ' is raised before the new value is stored.
+            ' is raised after the new value is stored.
             If Me._fileName <> value.Trim Then
+                Me._fileName = value.Trim
                 OnPropertyChanged("FileName")
             End If
-            Me._fileName = value.Trim
         End Set
         Get
             Return _fileName
@@ -25,9 +25,9 @@ Public Class OriginalInfo
     Public Property SoftName() As String
         Set(ByVal value As String)
             If Me._softName <> value.Trim Then
+                Me._softName = value.Trim
                 OnPropertyChanged("SoftName")
             End If
-            Me._softName = value.Trim
         End Set
         Get
             Return Me._softName

@@ -17,9 +17,9 @@ Public Class OtherInfo
     Public Property Accept() As String
         Set(ByVal value As String)
             If Me._accept <> value.Trim Then
+                Me._accept = value.Trim
                 OnPropertyChanged("Accept")
             End If
-            Me._accept = value.Trim
         End Set
         Get
             Return _accept
@@ -84,9 +84,10 @@ Public Class OtherInfo
 
     Public Function Clone() As OtherInfo
         ' The shallow copy leaves ReservedData and _errNumber pointing at the original's objects.
-        ' ReservedData is rebuilt with new TextBoxes holding the same text, while _errNumber stays
-        ' shared.
+        ' ReservedData is rebuilt with new TextBoxes holding the same text, and _errNumber with
+        ' copies of its lists.
         Dim rtn As OtherInfo = Me.MemberwiseClone()
+        rtn._errNumber = _errNumber.ToDictionary(Function(e) e.Key, Function(e) If(e.Value Is Nothing, Nothing, New List(Of Short)(e.Value)))
 
         Dim list As New BindingListExt(Of TextBox)
         For i As Integer = 0 To rtn.ReservedData.Count - 1

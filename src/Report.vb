@@ -82,15 +82,20 @@ Public Class Report
     End Sub
 
     ''' <summary>
-    ''' Only the file info and the rows are taken from the source; all other fields keep their
-    ''' initial values.
+    ''' The root path, kind, file info and rows are taken from the source, and the copy is backed up
+    ''' for CancelEdit; the check flag and hash keep their initial values.
     ''' </summary>
     Public Sub New(ByVal source As Report)
+        _xml = New XmlDoc
+        _rootPath = source.RootPath
+        _isKoji = source._isKoji
+        _fileKind = source._fileKind
         _fileInfo = source.FileInfo.Clone()
 
         For i As Integer = 0 To source.ShiryoData.Count - 1
             _reportData.Add(source.ShiryoData(i).Clone())
         Next
+        AcceptEdit()
     End Sub
 
     Public Property RootPath() As String
@@ -204,8 +209,8 @@ Public Class Report
             'オリジナルデータ情報
             Dim orgDataCount As Short = 0
 
-            ' This flag is never reset per entry, so once one entry reaches 100 original files,
-            ' every later entry reads none.
+            ' The 100 original-file limit is per entry, so the flag is cleared for each entry.
+            readOrgDataFtTooMuch = False
             If readOrgDataFtTooMuch = False Then
                 While _xml.MoveToChildNode("資料オリジナルファイル情報", orgDataCount)
                     If _reportData(infoCount).OriginalData.Count - 1 < orgDataCount Then

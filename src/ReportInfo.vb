@@ -28,12 +28,12 @@ Public Class ReportInfo
         End Get
         Set(ByVal value As String)
             ' Compared after trimming, so assigning "abc " when "abc" is stored raises no change.
-            ' The event fires before the field is updated, so handlers still read the old value. A
+            ' The event fires after the field is updated, so handlers read the new value. A
             ' Nothing value throws on Trim.
             If _materialBKind <> value.Trim Then
+                _materialBKind = value.Trim
                 OnPropertyChanged("MaterialBKind")
             End If
-            _materialBKind = value.Trim
         End Set
     End Property
     ''' <summary>資料小分類</summary>
@@ -43,9 +43,9 @@ Public Class ReportInfo
         End Get
         Set(ByVal value As String)
             If _materialSKind <> value.Trim Then
+                _materialSKind = value.Trim
                 OnPropertyChanged("MaterialSKind")
             End If
-            _materialSKind = value.Trim
         End Set
     End Property
     ''' <summary>資料名称</summary>
@@ -55,9 +55,9 @@ Public Class ReportInfo
         End Get
         Set(ByVal value As String)
             If _materialName <> value.Trim Then
+                _materialName = value.Trim
                 OnPropertyChanged("MaterialName")
             End If
-            _materialName = value.Trim
         End Set
     End Property
     ''' <summary>資料作成日</summary>
@@ -67,9 +67,9 @@ Public Class ReportInfo
         End Get
         Set(ByVal value As String)
             If _createDate <> value.Trim Then
+                _createDate = value.Trim
                 OnPropertyChanged("CreateDate")
             End If
-            _createDate = value.Trim
         End Set
     End Property
     ''' <summary>資料副題</summary>
@@ -79,9 +79,9 @@ Public Class ReportInfo
         End Get
         Set(ByVal value As String)
             If _subTitle <> value.Trim Then
+                _subTitle = value.Trim
                 OnPropertyChanged("SubTitle")
             End If
-            _subTitle = value.Trim
         End Set
     End Property
     ''' <summary>資料ファイル名</summary>
@@ -91,9 +91,9 @@ Public Class ReportInfo
         End Get
         Set(ByVal value As String)
             If _fileName <> value.Trim Then
+                _fileName = value.Trim
                 OnPropertyChanged("FileName")
             End If
-            _fileName = value.Trim
         End Set
     End Property
     ''' <summary>資料ファイル作成ソフトウェア名</summary>
@@ -103,9 +103,9 @@ Public Class ReportInfo
         End Get
         Set(ByVal value As String)
             If _softName <> value.Trim Then
+                _softName = value.Trim
                 OnPropertyChanged("SoftName")
             End If
-            _softName = value.Trim
         End Set
     End Property
     ''' <summary>原本情報</summary>
@@ -253,17 +253,17 @@ Public Class ReportInfo
             ' Originals are checked against fileNamesOrg, not fileNames.
             For rInc As Integer = 0 To OriginalData.Count - 1
                 rcode = CShort(OriginalData(rInc).Validate(info, chkRlt, fileNamesOrg))  'SUCCESSの場合はTrue
-                If rcode <> ComConst.RCODE.SUCCESS Then
+                If Not CBool(rcode) Then
                     ret = False
                 End If
             Next
             rcode = CShort(Other.Validate(chkRlt))  'SUCCESSの場合はTrue
-            If rcode <> ComConst.RCODE.SUCCESS Then
+            If Not CBool(rcode) Then
                 ret = False
             End If
         End If
 
-        Return CBool(rcode)
+        Return ret
     End Function
     ''' <summary>
     ''' チェック結果のエラー番号を返す

@@ -160,16 +160,16 @@ Partial Public Class frmMain
                     row = row.Replace("{4}", "―")
                 End If
 
+                '図面以外の場合は置き換え
+                If Not _isSelectDrawingFolder Then
+                    ' This replaces the word in the fixed labels only: the note in {5}, which can
+                    ' hold values from the data, is filled in afterwards.
+                    row = row.Replace("図面", "資料")
+                End If
                 If errs.Length >= 6 Then
                     row = row.Replace("{5}", errs(5))
                 Else
                     row = row.Replace("{5}", "―")
-                End If
-                '図面以外の場合は置き換え
-                If Not _isSelectDrawingFolder Then
-                    ' This replaces the word in the whole finished row, including values from the
-                    ' data, not only the fixed labels.
-                    row = row.Replace("図面", "資料")
                 End If
                 tableHTML &= ControlChars.NewLine & row
                 no += 1

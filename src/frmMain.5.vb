@@ -304,8 +304,8 @@ Partial Public Class frmMain
             ' In a custom format "/" is the culture's date separator, so the output follows the
             ' current culture.
             Dim dateTxt As String = nowTime.ToString("yyyy/MM/dd")
-            ' The format has a space after the colon, so 9:05 shows as "09: 05".
-            Dim timeTxt As String = nowTime.ToString("HH: mm")
+            ' 9:05 shows as "09:05".
+            Dim timeTxt As String = nowTime.ToString("HH:mm")
 
             ' The status strip needs at least three items: item 1 holds the date and item 2 the
             ' time. Text is written only when it changes, to avoid repainting on every tick.

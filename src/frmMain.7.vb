@@ -98,7 +98,7 @@ Partial Public Class frmMain
                                     End If
                                     ' Quotes are doubled for DataTable.Select filter syntax, so
                                     ' a'b is searched as name='a''b'.
-                                    If ds.Select(String.Format(String.Format("name='{0}'", value2.Replace("'", "''")))).Count = 0 Then
+                                    If ds.Select(String.Format("name='{0}'", value2.Replace("'", "''"))).Count = 0 Then
                                         ' The list table is assumed to have its columns in the
                                         ' order code, name, type.
                                         ds.Rows.Add("", value2, type)
@@ -149,7 +149,7 @@ Partial Public Class frmMain
                 ' The row number is 1-based, so RowIndex 2 shows as "3行".
                 lblIndex.Text = String.Format(String.Format("{0}行", rowNo))
             Else
-                lblIndex.Text = String.Format(String.Format("{0}行 － {1} － {2}", rowNo, id, title))
+                lblIndex.Text = String.Format("{0}行 － {1} － {2}", rowNo, id, title)
             End If
             '建築情報
             Dim data As BindingListExt(Of BuildInfo) = Nothing
@@ -310,7 +310,7 @@ Partial Public Class frmMain
                         If value = String.Empty Then
                             Continue For
                         End If
-                        If ds.Select(String.Format(String.Format("name='{0}'", value.Replace("'", "''")))).Count = 0 Then
+                        If ds.Select(String.Format("name='{0}'", value.Replace("'", "''"))).Count = 0 Then
                             ds.Rows.Add("00", value, "00")
                         End If
                     Next

@@ -960,7 +960,7 @@ Partial Class frmMain
         'DrawInstCode
         '
         Me.DrawInstCode.DataPropertyName = "DrawInstCode"
-        Me.DrawInstCode.HeaderText = "施設識別\nコード"
+        Me.DrawInstCode.HeaderText = "施設識別" & Global.Microsoft.VisualBasic.ChrW(10) & "コード"
         Me.DrawInstCode.MaxInputLength = 127
         Me.DrawInstCode.Name = "DrawInstCode"
         Me.DrawInstCode.ToolTipText = "発注者より提示されたコードを記入する"
@@ -968,7 +968,7 @@ Partial Class frmMain
         'DrawBuildCode
         '
         Me.DrawBuildCode.DataPropertyName = "DrawBuildCode"
-        Me.DrawBuildCode.HeaderText = "建築物識別\nコード"
+        Me.DrawBuildCode.HeaderText = "建築物識別" & Global.Microsoft.VisualBasic.ChrW(10) & "コード"
         Me.DrawBuildCode.MaxInputLength = 127
         Me.DrawBuildCode.Name = "DrawBuildCode"
         Me.DrawBuildCode.ToolTipText = "発注者より提示されたコードを記入する"
@@ -987,7 +987,7 @@ Partial Class frmMain
         '
         Me.DrawExist.DataPropertyName = "DrawExist"
         Me.DrawExist.DisplayStyleForCurrentCellOnly = True
-        Me.DrawExist.HeaderText = "電子成果品\nの有無"
+        Me.DrawExist.HeaderText = "電子成果品" & Global.Microsoft.VisualBasic.ChrW(10) & "の有無"
         Me.DrawExist.Name = "DrawExist"
         Me.DrawExist.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DrawExist.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
