@@ -675,7 +675,7 @@ Public Class Drawing
     Public Sub LoadFileNames(ByVal targetpath As String)
         Dim Path As String = System.IO.Path.Combine(targetpath, _
                                                      _fileInfo.FolderName)
-        Dim reg = ".*(\.P21|\.PDF|\.XMF)$"
+        Dim reg = ".*[(\.P21)(\.PDF)(\.XMF)]$"
         If Directory.Exists(Path) Then
             If _fileNames Is Nothing Then
                 _fileNames = GetFileNames(Path, reg)

@@ -47,6 +47,11 @@ Public Class CheckTests
             Dim ok As New CheckResult
             Assert.True(idx.Validate(ok))
             Assert.Equal(0, ok.ErrorCount)
+            Assert.True(idx.ConstData.Validate(idx.FileInfo, New CheckResult))
+            ' An error in the order data alone fails the works data; an empty one has no facility.
+            idx.ConstData.OrderData.OrderCode = "123456789"
+            Assert.False(idx.ConstData.Validate(idx.FileInfo, New CheckResult))
+            Assert.False(New IndexCInfo().Validate(idx.FileInfo, New CheckResult))
 
             idx.ConstData.ConstName = ""
             idx.ConstData.ContData.ContName = "ｹﾝｾﾂ"
@@ -56,6 +61,7 @@ Public Class CheckTests
             Assert.False(idx.Validate(r))
             Assert.Equal("1,1,2,0", String.Join(",", r.NonWriteCount, r.NotUsedCharCount, r.OverLengthCount, r.NotFoundFileCount))
             Assert.Equal(ComData.VAL_NONWRITE_ERROR, idx.ConstData.GetErrorNumber("ConstName"))
+            Assert.False(idx.ConstData.Validate(idx.FileInfo, New CheckResult))
             Assert.Equal(ComData.VAL_OVERLENGTH_ERROR, idx.ConstData.InstData(0).BuildData(0).GetErrorNumber("BuildLati"))
             Assert.Contains(idx.GetErrorDetails().Cast(Of String)(), Function(s) s.StartsWith("3,施設情報,建築物情報,建築物基準点緯度,1,"))
         End Using
@@ -95,6 +101,9 @@ Public Class CheckTests
             Dim good As New CheckResult
             Assert.True(draw.Validate(good))
             Assert.Equal(0, good.ErrorCount)
+            Assert.True(draw.DrawData(0).Validate(draw.FileInfo, False, New CheckResult))
+            draw.DrawData(0).DrawName = ""
+            Assert.False(draw.DrawData(0).Validate(draw.FileInfo, False, New CheckResult))
         End Using
     End Sub
 
@@ -128,11 +137,51 @@ Public Class CheckTests
             Assert.Equal(ComData.VAL_NONWRITE_ERROR, rep.ShiryoData(0).GetErrorNumber("MaterialSKind"))
             Assert.Equal(1, r.NotFoundFileCount)
             Assert.True(r.ExistsKanriFile)
+            Assert.False(rep.ShiryoData(0).Validate(rep.FileInfo, False, New CheckResult))
+            Assert.True(rep.ShiryoData(1).Validate(rep.FileInfo, False, New CheckResult))
+            rep.ShiryoData(0).MaterialSKind = "仮設"
+            tmp.Touch("PLAN", "PLAN0001.PDF")
+            Assert.True(rep.ShiryoData(0).Validate(rep.FileInfo, False, New CheckResult))
 
             Dim d As New CheckResult
             Assert.False(design.Validate(d))
             Assert.Equal(1, d.NonWriteCount)      ' 資料作成日 is required for design work
             Assert.Equal(ComData.VAL_NONWRITE_ERROR, design.ShiryoData(0).GetErrorNumber("CreateDate"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IndexDFailsOnAnErrorInItsOrderData()
+        Using tmp As New TempFolder
+            Dim idx As New IndexD(tmp.Path)
+            With idx.GyomuData
+                .MediaNo = "1"
+                .MediaNum = "1"
+                .MediaKind = "CD-R"
+                .MediaFormat = "JOLIET"
+                .BusinessCode = "123"
+                .BusinessName = "見本庁舎設計業務"
+                .BusinessKind = "基本設計"
+                .ContractPrice = "1000000"
+                .OrderData.OrderCode = "20000000"
+                .OrderData.OrderName = "大臣官房官庁営繕部"
+                .ContData.ContCode = "555"
+                .ContData.ContName = "見本設計"
+                .InstData(0).InstCode = "11"
+                .InstData(0).InstName = "見本庁舎"
+                .InstData(0).InstLati = "35.123456"
+                .InstData(0).InstLong = "139.123456"
+                .InstData(0).BuildData(0).BuildCode = "1"
+                .InstData(0).BuildData(0).BuildName = "本館"
+                .InstData(0).BuildData(0).BuildPlace = "架空県見本市"
+                .InstData(0).BuildData(0).BuildLati = "35.123456"
+                .InstData(0).BuildData(0).BuildLong = "139.123456"
+            End With
+            Dim ok As New CheckResult
+            Assert.True(idx.GyomuData.Validate(idx.FileInfo, ok))
+            Assert.Equal(0, ok.ErrorCount)
+            idx.GyomuData.OrderData.OrderCode = "123456789"
+            Assert.False(idx.GyomuData.Validate(idx.FileInfo, New CheckResult))
         End Using
     End Sub
 

@@ -83,6 +83,53 @@ Public Class IndexTests
     End Sub
 
     <Fact>
+    Public Sub BoundHandlersReadTheNewValue()
+        Dim objects As New Dictionary(Of String, NotifyPropertyChanged) From {
+            {"ConstName", New IndexCInfo}, {"BusinessName", New IndexDInfo}, {"OrderCode", New OrderInfo},
+            {"ContName", New ContInfo}, {"InstName", New InstInfo}, {"BuildName", New BuildInfo},
+            {"DrawName", New DrawingInfo}, {"MaterialName", New ReportInfo(True)}, {"FileName", New OriginalInfo},
+            {"Accept", New OtherInfo(ComData.enumOtherType.koji)}}
+        For Each pair In objects
+            Dim seen As String = Nothing
+            AddHandler pair.Value.PropertyChanged, Sub(s, e) seen = CStr(CallByName(s, e.PropertyName, CallType.Get))
+            CallByName(pair.Value, pair.Key, CallType.Let, " 新 ")
+            Assert.Equal("新", seen)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CopiesKeepTheirOwnErrorsAndRootPath()
+        Using tmp As New TempFolder
+            Dim original As New IndexCInfo
+            original.InstData.Add(New InstInfo)
+            original.InstData(0).BuildData.Add(New BuildInfo)
+            original.InstData(0).InstCode = "11"
+            Dim copy As IndexCInfo = original.Clone()
+            copy.ConstName = ""
+            copy.OrderData.OrderCode = "123456789"
+            copy.ContData.ContName = "ｹﾝｾﾂ"
+            copy.InstData(0).InstCode = "123456789"
+            copy.InstData(0).InstName = "本庁舎"
+            copy.InstData(0).chgKikan(1)
+            copy.Validate(Nothing, New CheckResult)
+            Assert.Equal(ComData.VAL_OVERLENGTH_ERROR, copy.InstData(0).GetErrorNumber("InstCode"))
+            Assert.Equal(ComData.VAL_NO_ERROR, original.GetErrorNumber("ConstName"))
+            Assert.Equal(ComData.VAL_NO_ERROR, original.OrderData.GetErrorNumber("OrderCode"))
+            Assert.Equal(ComData.VAL_NO_ERROR, original.ContData.GetErrorNumber("ContName"))
+            Assert.Equal(ComData.VAL_NO_ERROR, original.InstData(0).GetErrorNumber("InstCode"))
+
+            Dim idx As New IndexD(tmp.Path)
+            idx.GyomuData.BusinessName = "見本庁舎設計業務"
+            Assert.True(idx.SaveXml())
+            Dim idxCopy As New IndexD(idx)
+            idxCopy.GyomuData.BusinessName = "別業務"
+            idxCopy.CancelEdit()
+            Assert.Equal("見本庁舎設計業務", idxCopy.GyomuData.BusinessName)
+            Assert.True(idxCopy.Saved)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub IndexDWritesTheEmptyFacilityOnlyWhenNoneIsFilled()
         Using tmp As New TempFolder
             Dim idx As New IndexD(tmp.Path)
