@@ -94,7 +94,7 @@ Public Class OrderInfo
                     chkRlt.OverLengthCount += 1
                 Case ComData.VAL_NO_ERROR
                     If key = "FileName" Then
-                        Dim filePath As String = Path.Combine(info.RootPath, info.OrignalFileFoderName, value)
+                        Dim filePath As String = Path.Combine(info.RootPath, info.OriginalFileFolderName, value)
                         If Not File.Exists(filePath) Then
                             err = ComData.VAL_NOTFOUND_ERROR
                             chkRlt.NotFoundFileCount += 1
@@ -436,7 +436,7 @@ Public Class Utility
     ''' </summary>
     ''' <param name="path"></param>
     ''' <returns></returns>
-    Public Shared Function GetAppliacitonName(path As String) As String
+    Public Shared Function GetApplicationName(path As String) As String
         ' Returns an empty string when no associated command containing ".EXE" is found.
         Dim rgsTxt As String = FindAssociatedCommand(path).ToUpper()
         '関連プログラムが見つからなかった時

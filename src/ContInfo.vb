@@ -103,7 +103,7 @@ Public Class ContInfo
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function Validate(info As FileInfo, ByRef chkRlt As CheckResult) As Boolean
-        Dim properyIsValid As Boolean = True    '型式チェック正常判断用
+        Dim propertyIsValid As Boolean = True    '型式チェック正常判断用
 
         For Each key In _datainfos.Keys
             Dim res As Short 'チェック結果コード
@@ -119,7 +119,7 @@ Public Class ContInfo
             res = Validation.CheckValue(val, _datainfos(key))
 
             If res <> 0 Then
-                properyIsValid = False
+                propertyIsValid = False
             End If
             Select Case res
                 Case 1
@@ -133,7 +133,7 @@ Public Class ContInfo
             End Select
             If res = 0 Then
                 If key = "FileName" Then
-                    Dim fullname As String = IO.Path.Combine(info.RootPath, info.OrignalFileFoderName, val)
+                    Dim fullname As String = IO.Path.Combine(info.RootPath, info.OriginalFileFolderName, val)
                     '入力値が問題なかった場合に、ファイルの存在を確認する
                     If IO.File.Exists(fullname) = False Then
                         res = 4
@@ -144,7 +144,7 @@ Public Class ContInfo
             ' Overwritten on every call, so GetErrorNumber reports the latest Validate.
             _errNumber(key) = res
         Next
-        Return properyIsValid
+        Return propertyIsValid
     End Function
 
     ''' <summary>プロパティに応じたエラー番号を返す

@@ -148,14 +148,14 @@ Public Class Drawing
         Dim tmp As String
         Dim idx As Integer
 
-        Dim flgf As Boolean = False, flgg As Boolean = False
-        Dim flgh As Boolean = False
+        Dim readDrawInfoTooMuch As Boolean = False, readOrgDataTooMuch As Boolean = False
+        Dim readReservedDataTooMuch As Boolean = False
         Dim list As New List(Of String)
         Dim idx1 As Short = 0
 
-        ' The loop ends when no child is left, or only once all three limit flags are set. flgg
-        ' is cleared for each entry; flgh is never reset, so after one entry hits the 予備 limit,
-        ' later entries skip it (and the read fails).
+        ' The loop ends when no child is left, or only once all three limit flags are set.
+        ' readOrgDataTooMuch is cleared for each entry; readReservedDataTooMuch is never reset, so
+        ' after one entry hits the 予備 limit, later entries skip it (and the read fails).
         While _xml.MoveToChildNode("図面情報", idx1)
             If _drawingData.Count - 1 < idx1 Then
                 _drawingData.Add(New DrawingInfo)
@@ -206,8 +206,8 @@ Public Class Drawing
 
             Dim idx2 As Short = 0
 
-            flgg = False
-            If flgg = False Then
+            readOrgDataTooMuch = False
+            If readOrgDataTooMuch = False Then
                 While _xml.MoveToChildNode("図面オリジナルファイル情報", idx2)
                     If _drawingData.Item(idx1).OriginalData.Count - 1 < idx2 Then
                         _drawingData(idx1).OriginalData.Add(New OriginalInfo)
@@ -223,7 +223,7 @@ Public Class Drawing
                     ' An entry reads at most 100 original-file records (idx2 0 to 99). The rest
                     ' are not read, and no error is raised.
                     If idx2 > 99 Then
-                        flgg = True
+                        readOrgDataTooMuch = True
                         Exit While
                     End If
                 End While
@@ -233,7 +233,7 @@ Public Class Drawing
             If _xml.MoveToChildNode("その他", 0) Then
                 With _drawingData(idx1).Other
                     .Accept = GetXmlDataOf("受注者説明文", _xml)
-                    If flgh = False Then
+                    If readReservedDataTooMuch = False Then
                         Do
                             tmp = GetXmlDataOf("予備", _xml, idx3)
                             ' An empty 予備 ends the list, so values after a blank one are dropped.
@@ -246,7 +246,7 @@ Public Class Drawing
                             .ReservedData(idx3).Text = tmp
                             idx3 += 1
                             If idx3 > 99 Then
-                                flgh = True
+                                readReservedDataTooMuch = True
                                 Exit Do
                             End If
                         Loop
@@ -261,10 +261,10 @@ Public Class Drawing
             End If
             idx1 += 1
             If idx1 > 999 Then
-                flgf = True
+                readDrawInfoTooMuch = True
             End If
 
-            If flgf And flgg And flgh Then
+            If readDrawInfoTooMuch And readOrgDataTooMuch And readReservedDataTooMuch Then
                 Exit While
             End If
 
@@ -274,7 +274,7 @@ Public Class Drawing
 
         ' Only the reserved-data limit aborts the load. Entries read before that point stay
         ' overwritten, because ReadXml then skips AcceptEdit and the hash.
-        If flgh Then
+        If readReservedDataTooMuch Then
             errMsg += "<予備>"
         End If
 
@@ -387,7 +387,7 @@ Public Class Drawing
                 Directory.CreateDirectory(pathname)
             End If
             Dim orgPathname As String = System.IO.Path.Combine(_fileInfo.RootPath, _
-                                              _fileInfo.OrignalFileFoderName)
+                                              _fileInfo.OriginalFileFolderName)
             If Not Directory.Exists(orgPathname) Then
                 Directory.CreateDirectory(orgPathname)
             End If
@@ -692,7 +692,7 @@ Public Class Drawing
         End If
 
         Path = System.IO.Path.Combine(targetpath, _
-                                       _fileInfo.OrignalFileFoderName)
+                                       _fileInfo.OriginalFileFolderName)
         If Directory.Exists(Path) Then
             If _fileNamesOrg Is Nothing Then
                 _fileNamesOrg = GetFileNames(Path, "")

@@ -8,7 +8,7 @@ Public Class FileInfo
         Me.FolderName = folderName
         ' Zero gives False and any other value gives True.
         Me.IsExistOrg = CType(isExistOrg, Boolean)
-        Me.OrignalFileFoderName = orgFolderName
+        Me.OriginalFileFolderName = orgFolderName
 
         ' With the default empty RootPath, Path.Combine ignores it, so FolderName is resolved
         ' against the current directory.
@@ -20,7 +20,7 @@ Public Class FileInfo
     Public Property DocType As String
     Public Property FolderName As String
     Public Property IsExistOrg As Boolean
-    Public Property OrignalFileFoderName As String
+    Public Property OriginalFileFolderName As String
     Public Property RootPath As String
 
 

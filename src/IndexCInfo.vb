@@ -793,7 +793,7 @@ Public Class IndexCInfo
 
         Dim st As Boolean = True
         Dim checkResult As Short
-        Dim otC As Integer = 0
+        Dim inputBuildCount As Integer = 0
 
         ' Every key registered in the constructor needs a Case below, and a key without one is
         ' checked as an empty string. Adding a field therefore means adding a property, a DataInfo
@@ -907,27 +907,28 @@ Public Class IndexCInfo
         If checkResult = 0 Then st = False
         checkResult = ContData.Validate(info, chkRlt)
         If checkResult = 0 Then st = False
-        Dim tabi As Integer = 0
+        Dim inputInstCount As Integer = 0
 
-        ' tabi counts the entries that hold values, and decides whether the first entry must be
-        ' checked below.
-        For Each neuInst As InstInfo In InstData
+        ' inputInstCount counts the entries that hold values, and decides whether the first entry
+        ' must be checked below.
+        For Each inst As InstInfo In InstData
 
-            If neuInst.HasValues Then tabi += 1
-            checkResult = neuInst.Validate(info, chkRlt)
+            If inst.HasValues Then inputInstCount += 1
+            checkResult = inst.Validate(info, chkRlt)
             If checkResult = 0 Then
                 st = False
             End If
 
-            ' otC restarts for each entry and counts only that entry's buildings that hold values.
-            otC = 0
-            For Each neuBuild As BuildInfo In neuInst.BuildData
+            ' inputBuildCount restarts for each entry and counts only that entry's buildings that
+            ' hold values.
+            inputBuildCount = 0
+            For Each build As BuildInfo In inst.BuildData
 
                 '2006.07.20 非表示の System.IndexOutOfRangeException 対応 START
-                If neuBuild.HasValues Then
-                    otC += 1
+                If build.HasValues Then
+                    inputBuildCount += 1
                 End If
-                checkResult = neuBuild.Validate(info, chkRlt)
+                checkResult = build.Validate(info, chkRlt)
                 If checkResult = 0 Then
                     st = False
                 End If
@@ -937,8 +938,8 @@ Public Class IndexCInfo
             ' When an entry holds values but none of its buildings do, its first building is
             ' checked again with the third argument True, so BuildData must hold at least one
             ' item. Both sides of And are always evaluated, because And does not short-circuit.
-            If neuInst.HasValues And otC = 0 Then
-                If Not neuInst.BuildData.Item(0).Validate(info, chkRlt, True) Then st = False
+            If inst.HasValues And inputBuildCount = 0 Then
+                If Not inst.BuildData.Item(0).Validate(info, chkRlt, True) Then st = False
             End If
 
         Next
@@ -946,7 +947,7 @@ Public Class IndexCInfo
         ' This runs only when no InstInfo holds values and InstData has an item. It needs at least
         ' one BuildInfo in the first one, since Item(0) on an empty list throws. The first entry
         ' and its first building are then checked again with the third argument True.
-        If tabi = 0 AndAlso InstData.Count > 0 Then
+        If inputInstCount = 0 AndAlso InstData.Count > 0 Then
             If Not InstData.Item(0).Validate(info, chkRlt, True) Then st = False
             If Not InstData.Item(0).BuildData.Item(0).Validate(info, chkRlt, True) Then st = False
         End If

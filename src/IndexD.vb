@@ -456,14 +456,14 @@ Public Class IndexD
                 XMLSW.WriteLine(MakeEndTag("施設情報"))
             End If
 
-            Dim ohterInfo As OtherInfo = idxD.Other
-            If ohterInfo.HasReservedData() Then
+            Dim otherInfo As OtherInfo = idxD.Other
+            If otherInfo.HasReservedData() Then
                 ' 予備種別開始タグ/終了タグ出力
-                Dim count As Integer = ohterInfo.ReservedData.Count - 1
+                Dim count As Integer = otherInfo.ReservedData.Count - 1
                 For k As Integer = 0 To count
                     ' Reserved entries are trimmed before writing, and blank ones are dropped.
-                    If Trim(ohterInfo.ReservedData(k).Text) <> "" Then
-                        XMLSW.WriteLine(MakeDataBetweenTag(ohterInfo.ReservedData(k).Text.Trim(), "予備"))
+                    If Trim(otherInfo.ReservedData(k).Text) <> "" Then
+                        XMLSW.WriteLine(MakeDataBetweenTag(otherInfo.ReservedData(k).Text.Trim(), "予備"))
                     End If
                 Next
             End If

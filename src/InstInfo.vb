@@ -192,7 +192,7 @@ skip1:
                     '正常
                     If key = "FileName" Then
                         'ファイル存在チェック
-                        Dim filePath As String = IO.Path.Combine(info.RootPath, info.OrignalFileFoderName, val)
+                        Dim filePath As String = IO.Path.Combine(info.RootPath, info.OriginalFileFolderName, val)
                         If IO.File.Exists(filePath) = False Then
                             retVal = 4
                             chkRlt.NotFoundFileCount += 1

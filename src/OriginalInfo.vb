@@ -147,7 +147,7 @@ Public Class OriginalInfo
                             End If
                         Else
                             Dim path As String = System.IO.Path.Combine(info.RootPath,
-                                                                        info.OrignalFileFoderName,
+                                                                        info.OriginalFileFolderName,
                                                                         val)
                             If Not System.IO.File.Exists(path) Then
                                 num = 4

@@ -174,9 +174,9 @@ Public Class Report
     End Property
 #Region "XMLファイルからの読込"
     Private Function GetDataFromXml() As Boolean
-        Dim readSoftInfoMtTooMuch As Boolean = False
-        Dim readOrgDataFtTooMuch As Boolean = False
-        Dim readReservedDatatTooMuch As Boolean = False
+        Dim readSoftInfoTooMuch As Boolean = False
+        Dim readOrgDataTooMuch As Boolean = False
+        Dim readReservedDataTooMuch As Boolean = False
 
         '資料情報
         Dim infoCount As Short = 0
@@ -210,8 +210,8 @@ Public Class Report
             Dim orgDataCount As Short = 0
 
             ' The 100 original-file limit is per entry, so the flag is cleared for each entry.
-            readOrgDataFtTooMuch = False
-            If readOrgDataFtTooMuch = False Then
+            readOrgDataTooMuch = False
+            If readOrgDataTooMuch = False Then
                 While _xml.MoveToChildNode("資料オリジナルファイル情報", orgDataCount)
                     If _reportData(infoCount).OriginalData.Count - 1 < orgDataCount Then
                         _reportData(infoCount).OriginalData.Add(New OriginalInfo)
@@ -230,7 +230,7 @@ Public Class Report
                     ' After the increment, a value above 99 means 100 items (indexes 0 to 99) have
                     ' been read.
                     If orgDataCount > 99 Then
-                        readOrgDataFtTooMuch = True
+                        readOrgDataTooMuch = True
                         Exit While
                     End If
                 End While
@@ -244,7 +244,7 @@ Public Class Report
                     .Accept = Utility.GetXmlDataOf("受注者説明文", _xml)
 
                     Dim dataStr As String
-                    If readReservedDatatTooMuch = False Then
+                    If readReservedDataTooMuch = False Then
                         While True
                             ' Reading stops at the first 予備 that comes back empty, so values after
                             ' an empty one are not loaded.
@@ -256,7 +256,7 @@ Public Class Report
                             .ReservedData(otherCountInfo).Text = dataStr
                             otherCountInfo += 1S
                             If otherCountInfo > 99 Then
-                                readReservedDatatTooMuch = True
+                                readReservedDataTooMuch = True
                                 Exit While
                             End If
                         End While
@@ -270,13 +270,13 @@ Public Class Report
             If _xml.BackToParentNode() = False Then
             End If
             infoCount += 1S
-            If infoCount > 999 Then readSoftInfoMtTooMuch = True
+            If infoCount > 999 Then readSoftInfoTooMuch = True
 
             ' The loop stops early only when all three limits are hit. Reaching 1000 entries alone
             ' does not end it, so later entries are still read.
-            If readSoftInfoMtTooMuch = True And
-                readOrgDataFtTooMuch = True And
-                    readReservedDatatTooMuch = True Then
+            If readSoftInfoTooMuch = True And
+                readOrgDataTooMuch = True And
+                    readReservedDataTooMuch = True Then
                 Exit While
             End If
         End While
@@ -284,7 +284,7 @@ Public Class Report
         ' Only the 予備 limit is reported and makes the read fail. The entry and original-file
         ' limits only cut reading short.
         Dim msg As String = String.Empty
-        If readReservedDatatTooMuch = True Then msg &= "<予備>"
+        If readReservedDataTooMuch = True Then msg &= "<予備>"
 
         If msg <> "" Then
             msg = "以下の項目の要素数が制限を超えました。" & vbCrLf &
@@ -377,7 +377,7 @@ Public Class Report
                 System.IO.Directory.CreateDirectory(dirPath)
             End If
             Dim orgPath As String = System.IO.Path.Combine(_fileInfo.RootPath,
-                                                           _fileInfo.OrignalFileFoderName)
+                                                           _fileInfo.OriginalFileFolderName)
             If System.IO.Directory.Exists(orgPath) = False Then
                 System.IO.Directory.CreateDirectory(orgPath)
             End If
@@ -567,7 +567,7 @@ Public Class Report
                     _reportData.Add(New ReportInfo(_isKoji))
                 End If
                 _reportData(idx).FileName = fileName
-                _reportData(idx).SoftName = Utility.GetAppliacitonName(fileName)
+                _reportData(idx).SoftName = Utility.GetApplicationName(fileName)
                 idx += 1
             End If
         Next
@@ -610,7 +610,7 @@ Public Class Report
         End If
 
         folderPath = System.IO.Path.Combine(targetpath,
-                    _fileInfo.OrignalFileFoderName)
+                    _fileInfo.OriginalFileFolderName)
         If System.IO.Directory.Exists(folderPath) Then
             If _fileNamesOrg Is Nothing Then
                 ' An empty filter is passed for the ORG folder, unlike the PDF pattern used above.

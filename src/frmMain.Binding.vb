@@ -143,7 +143,7 @@ Partial Public Class frmMain
         ' The size is shown as prefix, grouped number with two decimals, then unit. For example,
         ' 1234567.891 becomes "1,234,567.89".
         reportlblSize0.Text = TOTALSIZE & Utility.GetFolderSize(rootDir, True).ToString("#,0.00") & BYTE_NAME 'ADD 2025/11/17
-        ' zumenlblSize1 and foldarSize1 are also written by SetDrawingData, so they show whichever
+        ' zumenlblSize1 and folderSize1 are also written by SetDrawingData, so they show whichever
         ' item was loaded last.
         zumenlblSize1.Text = TOTALSIZE & Utility.GetFolderSize(rootDir, True).ToString("#,0.00") & BYTE_NAME
 
@@ -151,7 +151,7 @@ Partial Public Class frmMain
         Dim folderDir As New System.IO.DirectoryInfo(Path.Combine(report.FileInfo.RootPath, report.FileInfo.FolderName))
         '2025/11/17 ADD
         folderSize2.Text = FOLDERSIZE & Utility.GetFolderSize(folderDir, True).ToString("#,0.00") & BYTE_NAME
-        foldarSize1.Text = FOLDERSIZE & Utility.GetFolderSize(folderDir, True).ToString("#,0.00") & BYTE_NAME
+        folderSize1.Text = FOLDERSIZE & Utility.GetFolderSize(folderDir, True).ToString("#,0.00") & BYTE_NAME
 
         ''2025/08/19 フォルダ名に合わせて表示を変更
         With grdOriginal
@@ -224,7 +224,7 @@ Partial Public Class frmMain
         Dim folderDir As New System.IO.DirectoryInfo(Path.Combine(drawing.FileInfo.RootPath, drawing.FileInfo.FolderName))
         '2025/11/17 ADD
         folderSize0.Text = FOLDERSIZE & Utility.GetFolderSize(folderDir, True).ToString("#,0.00") & BYTE_NAME
-        foldarSize1.Text = FOLDERSIZE & Utility.GetFolderSize(folderDir, True).ToString("#,0.00") & BYTE_NAME
+        folderSize1.Text = FOLDERSIZE & Utility.GetFolderSize(folderDir, True).ToString("#,0.00") & BYTE_NAME
 
 
         ''2025/08/19 フォルダ名に合わせて表示を変更

@@ -32,7 +32,7 @@ Partial Class frmMain
         Me.TreeView1 = New System.Windows.Forms.TreeView()
         Me.cmdBack = New System.Windows.Forms.Button()
         Me.TabPage6 = New System.Windows.Forms.TabPage()
-        Me.foldarSize1 = New System.Windows.Forms.Label()
+        Me.folderSize1 = New System.Windows.Forms.Label()
         Me.zumenlblSize1 = New System.Windows.Forms.Label()
         Me.fraOther = New System.Windows.Forms.GroupBox()
         Me.cmdOriYobiMoveUp = New System.Windows.Forms.Button()
@@ -430,7 +430,7 @@ Partial Class frmMain
         'TabPage6
         '
         Me.TabPage6.BackColor = System.Drawing.SystemColors.Control
-        Me.TabPage6.Controls.Add(Me.foldarSize1)
+        Me.TabPage6.Controls.Add(Me.folderSize1)
         Me.TabPage6.Controls.Add(Me.zumenlblSize1)
         Me.TabPage6.Controls.Add(Me.fraOther)
         Me.TabPage6.Controls.Add(Me.fraOriginal)
@@ -444,15 +444,15 @@ Partial Class frmMain
         Me.ToolTip2.SetToolTip(Me.TabPage6, "資料オリジナルファイル情報の管理情報を入力する")
         Me.ToolTip1.SetToolTip(Me.TabPage6, "図面オリジナル情報の管理項目を設定する")
         '
-        'foldarSize1
+        'folderSize1
         '
-        Me.foldarSize1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.foldarSize1.Location = New System.Drawing.Point(420, 3)
-        Me.foldarSize1.Name = "foldarSize1"
-        Me.foldarSize1.Size = New System.Drawing.Size(160, 17)
-        Me.foldarSize1.TabIndex = 5
-        Me.foldarSize1.Text = "フォルダサイズ："
-        Me.foldarSize1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.folderSize1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.folderSize1.Location = New System.Drawing.Point(420, 3)
+        Me.folderSize1.Name = "folderSize1"
+        Me.folderSize1.Size = New System.Drawing.Size(160, 17)
+        Me.folderSize1.TabIndex = 5
+        Me.folderSize1.Text = "フォルダサイズ："
+        Me.folderSize1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'zumenlblSize1
         '
@@ -2822,7 +2822,7 @@ Partial Class frmMain
     Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
     Friend WithEvents cmdBack As System.Windows.Forms.Button
     Friend WithEvents TabPage6 As TabPage
-    Friend WithEvents foldarSize1 As Label
+    Friend WithEvents folderSize1 As Label
     Friend WithEvents zumenlblSize1 As Label
     Friend WithEvents fraOther As Windows.Forms.GroupBox
     Friend WithEvents Label6 As Windows.Forms.Label

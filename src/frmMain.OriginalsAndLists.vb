@@ -1,5 +1,5 @@
 Imports System.IO
-Imports CalsEC2017.MyUtility
+Imports CalsEC2017.Utility
 
 Partial Public Class frmMain
   Inherits System.Windows.Forms.Form
@@ -702,13 +702,13 @@ Partial Public Class frmMain
         ' is missing, the dialog falls back to the root path.
         If _isSelectDrawingFolder Then
           With _drawingData
-            dir = Path.Combine(.FileInfo.RootPath, .FileInfo.OrignalFileFoderName)
+            dir = Path.Combine(.FileInfo.RootPath, .FileInfo.OriginalFileFolderName)
             If IO.Directory.Exists(dir) = False Then dir = .FileInfo.RootPath
           End With
           title = "図面オリジナルファイルの選択"
         Else
           With _reportData(tabBasicInf.Tag)
-            dir = Path.Combine(.FileInfo.RootPath, .FileInfo.OrignalFileFoderName)
+            dir = Path.Combine(.FileInfo.RootPath, .FileInfo.OriginalFileFolderName)
             If IO.Directory.Exists(dir) = False Then dir = .FileInfo.RootPath
           End With
           title = "資料オリジナルファイルの選択"
@@ -747,7 +747,7 @@ Partial Public Class frmMain
       If e.ColumnIndex = 0 Then
         'オリジナルファイルのアプリケーション名
         Dim application As String = CStr(grdOriginal.Item(e.ColumnIndex, e.RowIndex).Value)
-        grdOriginal.Item(e.ColumnIndex + 1, e.RowIndex).Value = Utility.GetAppliacitonName(application)
+        grdOriginal.Item(e.ColumnIndex + 1, e.RowIndex).Value = Utility.GetApplicationName(application)
       End If
     Catch ex As Exception
       Utility.ShowExceptionErrMsg(Me.Name & "/grdOriginal_CellValueChanged", ex)

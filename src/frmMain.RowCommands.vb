@@ -398,7 +398,7 @@ Partial Public Class frmMain
             '「標準処理種別」に関しては「適用ソフト」にデフォルト値を入れる
             If e.ColumnIndex = 5 Then
                 Dim work As String = CType(grdShiryoinfo(e.ColumnIndex, e.RowIndex).Value, String)
-                grdShiryoinfo(e.ColumnIndex + 1, e.RowIndex).Value = GetAppliacitonName(work)
+                grdShiryoinfo(e.ColumnIndex + 1, e.RowIndex).Value = GetApplicationName(work)
             Else
                 '' 設計の時　分野が変わった時の処理
                 If _isKoji Then
@@ -407,9 +407,9 @@ Partial Public Class frmMain
 
                 '分野が変わった場合は標準処理種別項目をクリアする
                 If e.ColumnIndex = 0 Then
-                    Dim mySampleCell As DataGridViewCell = grdShiryoinfo(1, e.RowIndex)
-                    If mySampleCell.Value <> String.Empty Then
-                        mySampleCell.Value = String.Empty
+                    Dim materialSKindCell As DataGridViewCell = grdShiryoinfo(1, e.RowIndex)
+                    If materialSKindCell.Value <> String.Empty Then
+                        materialSKindCell.Value = String.Empty
                     End If
 
                 End If

@@ -46,7 +46,7 @@ Partial Public Class frmMain
             zumenlblSize0.Visible = False
             folderSize2.Visible = False
             reportlblSize0.Visible = False
-            foldarSize1.Visible = False
+            folderSize1.Visible = False
             zumenlblSize1.Visible = False
 
             _constData = cons
