@@ -101,7 +101,7 @@ Public Class BuildInfo
         End If
 
         For Each key In _datainfos.Keys
-            _errNumber.Add(key, 0)
+            _errNumber.Add(key, ComData.VAL_NO_ERROR)
         Next
     End Sub
 
@@ -126,7 +126,7 @@ Public Class BuildInfo
 
         If Not noDataErr AndAlso Not Me.HasValues() Then
             For Each key As String In _datainfos.Keys
-                _errNumber(key) = 0
+                _errNumber(key) = ComData.VAL_NO_ERROR
             Next
             Return True
         End If
@@ -135,7 +135,7 @@ Public Class BuildInfo
             Dim val As String = CStr(CallByName(Me, key, CallType.Get))
 
             retVal = Validation.CheckValue(val, _datainfos(key))
-            If retVal = 0 AndAlso val <> String.Empty Then
+            If retVal = ComData.VAL_NO_ERROR AndAlso val <> String.Empty Then
                 Select Case key
                     Case "BuildLati"
                         retVal = Validation.chkLatitude(val)
@@ -145,14 +145,14 @@ Public Class BuildInfo
             End If
 
             Select Case retVal
-                Case 1
+                Case ComData.VAL_NONWRITE_ERROR
                     chkRlt.NonWriteCount += 1
-                Case 2
+                Case ComData.VAL_NOTUSEDCHAR_ERROR
                     chkRlt.NotUsedCharCount += 1
-                Case 3
+                Case ComData.VAL_OVERLENGTH_ERROR
                     chkRlt.OverLengthCount += 1
             End Select
-            If retVal <> 0 Then
+            If retVal <> ComData.VAL_NO_ERROR Then
                 isValid = False
             End If
             _errNumber(key) = retVal
@@ -162,7 +162,7 @@ Public Class BuildInfo
     End Function
 
     Public Sub chgKikan(ByVal kikan As Integer)
-        If kikan = 1 Then
+        If kikan = ComData.enmKikan.Eizen Then
             _datainfos.Item("BuildCode").setSize(8)
         Else
             _datainfos.Item("BuildCode").setSize(127)
@@ -183,7 +183,7 @@ Public Class BuildInfo
         Dim errInfo As New ArrayList
         For Each key As String In _datainfos.Keys
             Dim num As Short = _errNumber(key)
-            If num <> 0 Then
+            If num <> ComData.VAL_NO_ERROR Then
                 errInfo.Add(String.Join(",", {num, _datainfos(key).Tab, _datainfos(key).Category, _datainfos(key).Name, rowNum.ToString, "施設識別コード：" & instCode}))
             End If
         Next

@@ -66,10 +66,6 @@ Public Class ComData
         Check   ' 検査モード
     End Enum
 
-    ''' <summary>
-    ''' OriginalInfo and OtherInfo Validate compare against literals 1-4 instead of these constants,
-    ''' so any renumbering must be mirrored there.
-    ''' </summary>
     Public Const CHK_OK As Short = 0           'OK
     Public Const CHK_NON_WRT As Short = 1      '必須入力になっているが、記述がないため、検査NG
     Public Const CHK_NOT_USE As Short = 2      '定められた文字以外が使用されており、検査NG

@@ -78,7 +78,7 @@ Public Class ContInfo
         ' Every key starts at 0, the no-error code. GetErrorNumber throws for a name not added
         ' here.
         For Each key As String In _datainfos.Keys
-            _errNumber.Add(key, 0)
+            _errNumber.Add(key, ComData.VAL_NO_ERROR)
         Next
     End Sub
 
@@ -122,13 +122,13 @@ Public Class ContInfo
                 propertyIsValid = False
             End If
             Select Case res
-                Case 1
+                Case ComData.VAL_NONWRITE_ERROR
                     ' Counters are only added to, never reset here, so one CheckResult can total
                     ' several records. ByRef keeps the counts even if CheckResult is a structure.
                     chkRlt.NonWriteCount += 1
-                Case 2
+                Case ComData.VAL_NOTUSEDCHAR_ERROR
                     chkRlt.NotUsedCharCount += 1
-                Case 3
+                Case ComData.VAL_OVERLENGTH_ERROR
                     chkRlt.OverLengthCount += 1
             End Select
             If res = 0 Then

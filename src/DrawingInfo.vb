@@ -192,7 +192,7 @@ Public Class DrawingInfo
         ' Each validated key gets an error code starting at 0. GetErrorNumber throws
         ' KeyNotFoundException for any name not registered above.
         For Each key As String In _datainfos.Keys
-            _errNumber.Add(key, 0)
+            _errNumber.Add(key, ComData.VAL_NO_ERROR)
         Next
 
     End Sub
@@ -221,7 +221,7 @@ Public Class DrawingInfo
         clonedInfo._errNumber = New Dictionary(Of String, Short)
 
         For Each key As String In _datainfos.Keys
-            clonedInfo._errNumber.Add(key, 0)
+            clonedInfo._errNumber.Add(key, ComData.VAL_NO_ERROR)
         Next
 
         Return clonedInfo
@@ -245,7 +245,7 @@ Public Class DrawingInfo
         ' A blank row with noDataErr False clears its codes and adds nothing to chkRlt.
         If noDataErr = False AndAlso HasValues = False Then
             For i As Integer = 0 To _errNumber.Count - 1
-                _errNumber(_errNumber.Keys(i)) = 0
+                _errNumber(_errNumber.Keys(i)) = ComData.VAL_NO_ERROR
             Next
             Return False
         End If
@@ -295,23 +295,23 @@ Public Class DrawingInfo
             ' Codes 1 to 3 come from CheckValue. Code 4 is set below only after the name passed
             ' those checks.
             Select Case rtCode
-                Case 1 : chkRlt.NonWriteCount += 1
-                Case 2 : chkRlt.NotUsedCharCount += 1
-                Case 3 : chkRlt.OverLengthCount += 1
-                Case 0
+                Case ComData.VAL_NONWRITE_ERROR : chkRlt.NonWriteCount += 1
+                Case ComData.VAL_NOTUSEDCHAR_ERROR : chkRlt.NotUsedCharCount += 1
+                Case ComData.VAL_OVERLENGTH_ERROR : chkRlt.OverLengthCount += 1
+                Case ComData.VAL_NO_ERROR
                     If key = "DrawFile" AndAlso s <> String.Empty Then
                         If frmStart.MultiChecked Then
                             ' When MultiChecked is set, fileNames must be supplied. With the
                             ' default Nothing, this lookup throws.
                             If Not fileNames.ContainsKey(s) Then
-                                rtCode = 4
+                                rtCode = ComData.VAL_NOTFOUND_ERROR
                                 chkRlt.NotFoundFileCount += 1
                             End If
                         Else
                             ' 図面XMLファイル内に記載されている図面ファイルの存在チェック
                             Dim fileName As String = System.IO.Path.Combine(info.RootPath, info.FolderName, s)
                             If Not System.IO.File.Exists(fileName) Then
-                                rtCode = 4
+                                rtCode = ComData.VAL_NOTFOUND_ERROR
                                 chkRlt.NotFoundFileCount += 1
                             End If
                         End If

@@ -732,7 +732,7 @@ Public Class IndexCInfo
         ' Every key starts at zero so that GetErrorNumber works before the first Validate. Until
         ' then GetErrorInfo returns an empty list.
         For Each key As String In _datainfos.Keys
-            _errNumber.Add(key, CShort(0))
+            _errNumber.Add(key, ComData.VAL_NO_ERROR)
         Next
 
     End Sub
@@ -878,7 +878,7 @@ Public Class IndexCInfo
 
             checkResult = Validation.CheckValue(val, _datainfos(key))
 
-            If checkResult <> 0 Then
+            If checkResult <> ComData.VAL_NO_ERROR Then
                 st = False
             End If
             ' Codes 1, 2 and 3 each add to one counter of chkRlt. Any other nonzero code makes the
@@ -886,11 +886,11 @@ Public Class IndexCInfo
             ' sum with whatever the caller passed in and with the counts from the child objects
             ' below.
             Select Case checkResult
-                Case 1
+                Case ComData.VAL_NONWRITE_ERROR
                     chkRlt.NonWriteCount += 1
-                Case 2
+                Case ComData.VAL_NOTUSEDCHAR_ERROR
                     chkRlt.NotUsedCharCount += 1
-                Case 3
+                Case ComData.VAL_OVERLENGTH_ERROR
                     chkRlt.OverLengthCount += 1
 
             End Select

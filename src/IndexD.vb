@@ -621,7 +621,7 @@ Public Class IndexD
 
         '業務情報　要素1個
         If _xml.MoveToChildNode( _
-              "業務情報", CShort(0)) Then
+              "業務情報", 0) Then
             With _gyomuData
                 .BusinessCode = GetXmlDataOf("業務番号", _xml, 0)
                 .BusinessName = GetXmlDataOf("業務名称", _xml, 0)
@@ -766,7 +766,7 @@ Public Class IndexD
                         .ReservedData.Add(New TextBox())
                     End If
                     .ReservedData(otherIDX).Text = reserved
-                    otherIDX += CShort(1)
+                    otherIDX += 1
                 Loop
             End If
         End With

@@ -279,7 +279,7 @@ skip1:
         _reportOriginal = "REPORT\ORG".Replace("\", "/")
 
         For Each key In _datainfos.Keys
-            _errNumber.Add(key, 0)
+            _errNumber.Add(key, ComData.VAL_NO_ERROR)
         Next
     End Sub
 
@@ -370,17 +370,17 @@ skip1:
             '桁数チェック
             retVal = Validation.CheckValue(val, _datainfos(key))
 
-            If retVal <> 0 Then
+            If retVal <> ComData.VAL_NO_ERROR Then
                 isValid = False
             End If
             Select Case retVal
-                Case 1
+                Case ComData.VAL_NONWRITE_ERROR
                     chkRlt.NonWriteCount += 1
-                Case 2
+                Case ComData.VAL_NOTUSEDCHAR_ERROR
                     chkRlt.NotUsedCharCount += 1
-                Case 3
+                Case ComData.VAL_OVERLENGTH_ERROR
                     chkRlt.OverLengthCount += 1
-                Case 0
+                Case ComData.VAL_NO_ERROR
 
 
             End Select
@@ -455,7 +455,7 @@ skip1:
         Dim errInfo As New ArrayList
         For Each key As String In _datainfos.Keys
             Dim num As Short = _errNumber(key)
-            If num <> 0 Then
+            If num <> ComData.VAL_NO_ERROR Then
                 errInfo.Add(String.Join(",", {num, _datainfos(key).Tab, _datainfos(key).Category, _datainfos(key).Name}))
             End If
         Next

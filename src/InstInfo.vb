@@ -97,7 +97,7 @@ Public Class InstInfo
 skip1:
 
         For Each key In _datainfos.Keys
-            _errNumber.Add(key, 0)
+            _errNumber.Add(key, ComData.VAL_NO_ERROR)
         Next
     End Sub
 
@@ -160,7 +160,7 @@ skip1:
             '桁数チェック
             retVal = Validation.CheckValue(val, _datainfos(key))
 
-            If retVal = 0 Then
+            If retVal = ComData.VAL_NO_ERROR Then
 
                 Select Case key
 
@@ -176,25 +176,25 @@ skip1:
                 End Select
             End If
 
-            If retVal <> 0 Then
+            If retVal <> ComData.VAL_NO_ERROR Then
                 isValid = False
             End If
 
             Select Case retVal
-                Case 1
+                Case ComData.VAL_NONWRITE_ERROR
                     chkRlt.NonWriteCount += 1
-                Case 2
+                Case ComData.VAL_NOTUSEDCHAR_ERROR
                     chkRlt.NotUsedCharCount += 1
-                Case 3
+                Case ComData.VAL_OVERLENGTH_ERROR
                     chkRlt.OverLengthCount += 1
-                Case 4
-                Case 0
+                Case ComData.VAL_NOTFOUND_ERROR
+                Case ComData.VAL_NO_ERROR
                     '正常
                     If key = "FileName" Then
                         'ファイル存在チェック
                         Dim filePath As String = IO.Path.Combine(info.RootPath, info.OriginalFileFolderName, val)
                         If IO.File.Exists(filePath) = False Then
-                            retVal = 4
+                            retVal = ComData.VAL_NOTFOUND_ERROR
                             chkRlt.NotFoundFileCount += 1
                         End If
                     End If
@@ -208,7 +208,7 @@ skip1:
     End Function
 
     Public Sub chgKikan(ByVal kikan As Integer)
-        If kikan = 1 Then
+        If kikan = ComData.enmKikan.Eizen Then
             _datainfos.Item("InstCode").setSize(8)
         Else
             _datainfos.Item("InstCode").setSize(127)
@@ -228,7 +228,7 @@ skip1:
         Dim errInfo As New ArrayList
         For Each key As String In _datainfos.Keys
             Dim num As Short = _errNumber(key)
-            If num <> 0 Then
+            If num <> ComData.VAL_NO_ERROR Then
                 errInfo.Add(String.Join(",", {num, _datainfos(key).Tab, _datainfos(key).Category, _datainfos(key).Name, rowNum.ToString}))
             End If
         Next

@@ -85,7 +85,7 @@ Public Class OriginalInfo
         ' Every rule key starts with code 0, so GetErrorNumber and GetErrorInfo find an entry for
         ' each field.
         For Each ky As String In _datainfos.Keys
-            _errNumber.Add(ky, 0)
+            _errNumber.Add(ky, ComData.VAL_NO_ERROR)
         Next
 
         Me.FileName = String.Empty
@@ -100,7 +100,7 @@ Public Class OriginalInfo
 
         rtn._errNumber = New Dictionary(Of String, Short)
         For Each ky As String In _datainfos.Keys
-            rtn._errNumber.Add(ky, 0)
+            rtn._errNumber.Add(ky, ComData.VAL_NO_ERROR)
         Next
         Return rtn
     End Function
@@ -126,23 +126,23 @@ Public Class OriginalInfo
 
             ' This is decided before the file-existence check, so a missing file (code 4) is
             ' counted but does not make the result False.
-            If num <> 0 Then rtn = False
+            If num <> ComData.VAL_NO_ERROR Then rtn = False
 
             Select Case num
-                Case 1
+                Case ComData.VAL_NONWRITE_ERROR
                     chkRlt.NonWriteCount += 1
-                Case 2
+                Case ComData.VAL_NOTUSEDCHAR_ERROR
                     chkRlt.NotUsedCharCount += 1
-                Case 3
+                Case ComData.VAL_OVERLENGTH_ERROR
                     chkRlt.OverLengthCount += 1
-                Case 0
+                Case ComData.VAL_NO_ERROR
                     If ky = "FileName" AndAlso Not val = String.Empty Then
                         ' In multi mode fileNamesOrg must be supplied, and the name is looked up
                         ' there. Otherwise the file is checked on disk, e.g. RootPath "C:\r",
                         ' folder "ORG", name "a.pdf" gives "C:\r\ORG\a.pdf".
                         If frmStart.MultiChecked Then
                             If Not fileNamesOrg.ContainsKey(val) Then
-                                num = 4
+                                num = ComData.VAL_NOTFOUND_ERROR
                                 chkRlt.NotFoundFileCount += 1
                             End If
                         Else
@@ -150,7 +150,7 @@ Public Class OriginalInfo
                                                                         info.OriginalFileFolderName,
                                                                         val)
                             If Not System.IO.File.Exists(path) Then
-                                num = 4
+                                num = ComData.VAL_NOTFOUND_ERROR
                                 chkRlt.NotFoundFileCount += 1
                             End If
                         End If
@@ -178,7 +178,7 @@ Public Class OriginalInfo
         Dim num As Short
         For Each ky As String In _datainfos.Keys
             num = _errNumber(ky)
-            If num <> 0 Then
+            If num <> ComData.VAL_NO_ERROR Then
                 rtn.Add(String.Join(",", {num,
                                           _datainfos(ky).Tab,
                                           _datainfos(ky).Category,

@@ -133,14 +133,14 @@ Public Class OtherInfo
             For cnt As Integer = 0 To val.Length - 1
                 num = Validation.CheckValue(val(cnt), _datainfos(ky))
 
-                If num <> 0 Then rtn = False
+                If num <> ComData.VAL_NO_ERROR Then rtn = False
 
                 Select Case num
-                    Case 1
+                    Case ComData.VAL_NONWRITE_ERROR
                         chkRlt.NonWriteCount += 1
-                    Case 2
+                    Case ComData.VAL_NOTUSEDCHAR_ERROR
                         chkRlt.NotUsedCharCount += 1
-                    Case 3
+                    Case ComData.VAL_OVERLENGTH_ERROR
                         chkRlt.OverLengthCount += 1
                     Case Else
                 End Select
@@ -230,7 +230,7 @@ Public Class OtherInfo
                 ' nothing to enumerate and fails.
                 For Each val2 As Short In _errNumber(ky)
                     num = val2
-                    If num <> 0 Then
+                    If num <> ComData.VAL_NO_ERROR Then
                         Select Case ky
                             Case "Accept"
                                 ' Accept has a single value, so its row column is -1.

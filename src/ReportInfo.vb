@@ -283,7 +283,7 @@ Public Class ReportInfo
     Public Function GetErrorInfo(count As Integer) As ArrayList
         Dim ret As New ArrayList
         For Each key As String In _datainfos.Keys
-            Dim tmp As Short = CShort(_errNumber.Item(key))
+            Dim tmp As Short = _errNumber.Item(key)
             If tmp <> ComConst.RCODE.SUCCESS Then
                 ' For example, code 4 on FileName in row 3 gives "4,資料情報,資料情報,資料ファイル名,3".
                 ret.Add(String.Join(",", New Object() {tmp, _datainfos(key).Tab, _datainfos(key).Category, _datainfos(key).Name, count.ToString}))

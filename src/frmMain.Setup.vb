@@ -30,7 +30,7 @@ Partial Public Class frmMain
 
             Me.Text = Utility.GetAppTitle()
             'ステータスバーに発注機関設定
-            If _kikan = 1 Then
+            If _kikan = ComData.enmKikan.Eizen Then
                 StatusStrip1.Items.Item(0).Text = "発注機関-国土交通省官庁営繕事業"
             Else
                 StatusStrip1.Items.Item(0).Text = "発注機関-国土交通省官庁営繕事業以外"
@@ -56,7 +56,7 @@ Partial Public Class frmMain
             _reportData = repo
             ' In this constructor the list-only style applies whenever kikan is 1. The loading
             ' constructor applies it only in Create mode.
-            If _kikan = 1 Then
+            If _kikan = ComData.enmKikan.Eizen Then
                 cmbKoji.DropDownStyle = ComboBoxStyle.DropDownList
             Else
                 cmbKoji.DropDownStyle = ComboBoxStyle.DropDown
@@ -121,7 +121,7 @@ Partial Public Class frmMain
 
             Me.Text = Utility.GetAppTitle()
             'ステータスバーに発注機関設定
-            If kikan = 1 Then
+            If kikan = ComData.enmKikan.Eizen Then
                 StatusStrip1.Items.Item(0).Text = "発注機関-国土交通省官庁営繕事業"
             Else
                 StatusStrip1.Items.Item(0).Text = "発注機関-国土交通省官庁営繕事業以外"
@@ -132,7 +132,7 @@ Partial Public Class frmMain
                 _constData = Utility.LoadIndexCData(dataPath)
                 ' The construction list is fixed to its items only when creating for the
                 ' ministry's building works. Check mode or other agencies allow free text.
-                If _mode = ComData.enmMode.Create AndAlso _kikan = 1 Then
+                If _mode = ComData.enmMode.Create AndAlso _kikan = ComData.enmKikan.Eizen Then
                     cmbKoji.DropDownStyle = ComboBoxStyle.DropDownList
                 Else
                     cmbKoji.DropDownStyle = ComboBoxStyle.DropDown

@@ -129,16 +129,16 @@ Partial Public Class frmMain
                 ' previous row, or empty ones on the first row, because errtext and errclass are
                 ' declared outside the loop.
                 Select Case Integer.Parse(errs(0))
-                    Case 1
+                    Case ComData.VAL_NONWRITE_ERROR
                         errtext = "必須項目未記入"
                         errclass = "err1"
-                    Case 2
+                    Case ComData.VAL_NOTUSEDCHAR_ERROR
                         errtext = "禁止文字の使用"
                         errclass = "err2"
-                    Case 3
+                    Case ComData.VAL_OVERLENGTH_ERROR
                         errtext = "データ長エラー"
                         errclass = "err3"
-                    Case 4
+                    Case ComData.VAL_NOTFOUND_ERROR
                         errtext = "ファイル未検出"
                         errclass = "err4"
                 End Select
