@@ -28,11 +28,7 @@ Public Class FileInfo
     ''' A shallow copy is enough because every property is a String or a Boolean.
     ''' </summary>
     Public Function Clone() As FileInfo
-        Dim clonedInfo As FileInfo
-
-        clonedInfo = CType(Me.MemberwiseClone, FileInfo)
-
-        Return clonedInfo
+        Return CType(Me.MemberwiseClone, FileInfo)
     End Function
 
 End Class
