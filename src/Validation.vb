@@ -14,7 +14,7 @@ Public Class Validation
     ' returns 0. Only the first failing check is reported, in the order 1, 2, 3.
     If info.Require = DataInfo.enmRequirement.reqMust Then
       If value.Trim = "" Then
-        Return 1
+        Return ComData.VAL_NONWRITE_ERROR
       End If
     End If
 
@@ -22,15 +22,15 @@ Public Class Validation
     Dim Errlist As New List(Of String)
     ' info.Type is used as the bit mask described in IsUsableCharacters.
     If IsUsableCharacters(value, CShort(info.Type), Errlist) = False Then
-      Return 2
+      Return ComData.VAL_NOTUSEDCHAR_ERROR
     End If
 
     '文字数サイズ(バイト数)
     If info.Size < LenB(value) Then
-      Return 3
+      Return ComData.VAL_OVERLENGTH_ERROR
     End If
 
-    Return 0
+    Return ComData.VAL_NO_ERROR
 
   End Function
 
@@ -269,9 +269,9 @@ Public Class Validation
     ' digit fails.
     Dim r As New System.Text.RegularExpressions.Regex("^[0-9]{2}\.[0-9]{6}$")
     If r.IsMatch(value) = True Then
-      Return 0
+      Return ComData.VAL_NO_ERROR
     Else
-      Return 3
+      Return ComData.VAL_OVERLENGTH_ERROR
     End If
   End Function
 
@@ -280,9 +280,9 @@ Public Class Validation
     ' error.
     Dim r As New System.Text.RegularExpressions.Regex("^[0-9]{3}\.[0-9]{6}$")
     If r.IsMatch(value) = True Then
-      Return 0
+      Return ComData.VAL_NO_ERROR
     Else
-      Return 3
+      Return ComData.VAL_OVERLENGTH_ERROR
     End If
   End Function
 
