@@ -82,7 +82,7 @@ Public Class OrderInfo
                     value = OrderName.Trim
             End Select
             err = Validation.CheckValue(value, _datainfos(key))
-            If err <> 0 Then
+            If err <> ComData.VAL_NO_ERROR Then
                 result = False
             End If
             Select Case err

@@ -118,7 +118,7 @@ Public Class ContInfo
             ' invalid, including a code without a counter.
             res = Validation.CheckValue(val, _datainfos(key))
 
-            If res <> 0 Then
+            If res <> ComData.VAL_NO_ERROR Then
                 propertyIsValid = False
             End If
             Select Case res
@@ -131,12 +131,12 @@ Public Class ContInfo
                 Case ComData.VAL_OVERLENGTH_ERROR
                     chkRlt.OverLengthCount += 1
             End Select
-            If res = 0 Then
+            If res = ComData.VAL_NO_ERROR Then
                 If key = "FileName" Then
                     Dim fullname As String = IO.Path.Combine(info.RootPath, info.OriginalFileFolderName, val)
                     '入力値が問題なかった場合に、ファイルの存在を確認する
                     If IO.File.Exists(fullname) = False Then
-                        res = 4
+                        res = ComData.VAL_NOTFOUND_ERROR
                         chkRlt.NotFoundFileCount += 1
                     End If
                 End If

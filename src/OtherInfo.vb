@@ -160,9 +160,9 @@ Public Class OtherInfo
     End Function
 
     Public Overloads Function GetErrorNumber(ByVal name As String, ByVal index As Integer) As Short
-        If IsNothing(_errNumber(name)) Then Return 0
+        If IsNothing(_errNumber(name)) Then Return ComData.VAL_NO_ERROR
         ' An index past the end returns 0 rather than throwing.
-        If index > _errNumber(name).ToArray.Count - 1 Then Return 0
+        If index > _errNumber(name).ToArray.Count - 1 Then Return ComData.VAL_NO_ERROR
         Return _errNumber(name).ToArray()(index)
     End Function
 
@@ -184,7 +184,7 @@ Public Class OtherInfo
     Public Sub InsertErrorNumber(ByVal name As String, ByVal index As Integer)
         If _errNumber(name) Is Nothing Then Exit Sub
 
-        _errNumber(name).Add(0)
+        _errNumber(name).Add(ComData.VAL_NO_ERROR)
         For i As Integer = _errNumber(name).Count - 1 To index + 1 Step -1
             ChangeErrorNumber(name, i, i - 1)
         Next

@@ -236,13 +236,13 @@ Public Class ReportInfo
                                 If Not fileNames.ContainsKey(val) Then
                                     ' Code 4 is stored for the field and counted in
                                     ' NotFoundFileCount.
-                                    rcode = 4
+                                    rcode = ComData.VAL_NOTFOUND_ERROR
                                     chkRlt.NotFoundFileCount += 1
                                 End If
                             Else
                                 Dim fname As String = IO.Path.Combine(info.RootPath, info.FolderName, val)
                                 If Not IO.File.Exists(fname) Then
-                                    rcode = 4
+                                    rcode = ComData.VAL_NOTFOUND_ERROR
                                     chkRlt.NotFoundFileCount += 1
                                 End If
                             End If
