@@ -673,16 +673,12 @@ Public Class Utility
     ''' </summary>
     ''' <returns></returns>
     Public Shared Function ExistKanriFile(dataPath As String) As Integer
-        Dim c As Boolean = False
-        Dim d As Boolean = False
         Dim ret As Integer = 0
         ' The flags add up: 1 for INDEX_C, 2 for INDEX_D, 3 for both.
         If File.Exists(Path.Combine(dataPath, "INDEX_C.XML")) Then
-            c = True
             ret += 1
         End If
         If File.Exists(Path.Combine(dataPath, "INDEX_D.XML")) Then
-            d = True
             ret += 2
         End If
 

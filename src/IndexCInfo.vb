@@ -760,13 +760,8 @@ Public Class IndexCInfo
         Dim obj As IndexCInfo = CType(Me.MemberwiseClone(), IndexCInfo)
         obj._errNumber = New Dictionary(Of String, Short)(_errNumber)
 
-        Dim odate As New OrderInfo
-        odate = obj.OrderData.Clone()
-        obj.OrderData = odate
-
-        Dim [cdate] As New ContInfo
-        [cdate] = obj.ContData.Clone()
-        obj.ContData = [cdate]
+        obj.OrderData = obj.OrderData.Clone()
+        obj.ContData = obj.ContData.Clone()
 
         ' The list is rebuilt item by item through InstInfo.Clone, and an empty InstData gives an
         ' empty copy.

@@ -294,16 +294,10 @@ skip1:
         newObj._errNumber = New Dictionary(Of String, Short)(_errNumber)
 
         '業務情報クラスもコピーする
-        Dim newOrderData As OrderInfo
-        newOrderData = New OrderInfo
-        newOrderData = newObj.OrderData.Clone
-        newObj.OrderData = newOrderData
+        newObj.OrderData = newObj.OrderData.Clone
 
         '契約情報クラスもコピーする
-        Dim newContData As ContInfo
-        newContData = New ContInfo
-        newContData = newObj.ContData.Clone
-        newObj.ContData = newContData
+        newObj.ContData = newObj.ContData.Clone
 
         '施設情報リストもコピーする
         Dim newInstData As BindingListExt(Of InstInfo)
