@@ -191,7 +191,6 @@ Public Class Utility
         ' enum. It holds 16 entries, so a kind whose value is 16 raises IndexOutOfRangeException
         ' here. Each code file row needs at least three fields, or the loop below throws.
         Dim listFiles() As String = {"メディア種別.txt", "図面種類.txt", "図面尺度.txt", "工事種別※2.txt", "工事_報告書_大分類_7.txt", "工事_報告書_大分類_0.txt", "工事_報告書_大分類_1.txt", "工事_報告書_大分類_2.txt", "工事_報告書_大分類_3.txt", "工事_報告書_大分類_4.txt", "工事_報告書_大分類_5.txt", "工事_報告書_大分類_6.txt", "工事_報告書_大分類_8.txt", "設計_報告書_大分類.txt", "設計_報告書_小分類.txt", "電子成果品の有無.txt"}
-        Dim lists As String() = listFiles(CInt(listType)).Split(","c)
 
         Dim cds As List(Of String()) = Nothing
         Dim csvPath As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "code", listFiles(CInt(listType)))
@@ -217,7 +216,6 @@ Public Class Utility
         ' This list has one more entry than the column overload. The extra last kind works only
         ' with a ComboBox.
         Dim listFiles() As String = {"メディア種別.txt", "図面種類.txt", "図面尺度.txt", "工事種別※2.txt", "工事_報告書_大分類_7.txt", "工事_報告書_大分類_0.txt", "工事_報告書_大分類_1.txt", "工事_報告書_大分類_2.txt", "工事_報告書_大分類_3.txt", "工事_報告書_大分類_4.txt", "工事_報告書_大分類_5.txt", "工事_報告書_大分類_6.txt", "工事_報告書_大分類_8.txt", "設計_報告書_大分類.txt", "設計_報告書_小分類.txt", "電子成果品の有無.txt", "工事分野.txt"}
-        Dim lists As String() = listFiles(CInt(listType)).Split(","c)
 
         Dim cds As List(Of String()) = Nothing
         Dim csvPath As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "code", listFiles(CInt(listType)))
@@ -295,17 +293,15 @@ Public Class Utility
     End Sub
 
     Public Shared Sub ShowExceptionErrMsg(name As String, ex As Exception)
-        Dim dlgrt As DialogResult
         Dim errMsg As String()
         ' StackTrace is Nothing for an exception that was never thrown, so Split would fail. Only
         ' the first stack line is shown.
         errMsg = ex.StackTrace.Split(New Char() {ChrW(13)})
-        dlgrt = MessageBox.Show(ex.Message & vbCrLf & vbCrLf & errMsg(0), "エラー:" & name, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        MessageBox.Show(ex.Message & vbCrLf & vbCrLf & errMsg(0), "エラー:" & name, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     Public Shared Sub ShowErrMsg(msg As String)
-        Dim dlgrt As DialogResult
-        dlgrt = MessageBox.Show(msg, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        MessageBox.Show(msg, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     Public Shared Function ShowConfirmMsg(msg As String, Optional caption As String = "確認", Optional messageBoxButtons As MessageBoxButtons = Windows.Forms.MessageBoxButtons.YesNo, Optional messageBoxIcon As MessageBoxIcon = Windows.Forms.MessageBoxIcon.Question) As DialogResult

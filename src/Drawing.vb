@@ -308,13 +308,9 @@ Public Class Drawing
     End Sub
 
     Public Function GetDrawingInfo(ByVal fileName As String) As DrawingInfo
-        Dim infor As DrawingInfo
-
         ' First throws when no entry has this exact DrawFile.
-        infor = (From t In _drawingData _
-                 Where t.DrawFile = fileName).First
-
-        Return infor
+        Return (From t In _drawingData _
+                Where t.DrawFile = fileName).First
     End Function
 
     ''' <summary>

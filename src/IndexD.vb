@@ -548,7 +548,6 @@ Public Class IndexD
     ''' -　なし
     ''' </remarks>
     Public Function GetErrorDetails() As System.Collections.ArrayList
-        Dim areaName As String = String.Empty
         Dim errList As New ArrayList
         ' baseId counts every facility slot from 1, empty ones included, and childId restarts at 1
         ' for each facility. The second building of the third slot is reported with 3 and 2.

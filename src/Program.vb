@@ -24,8 +24,6 @@ Public Class Program
             Catch ex As Threading.AbandonedMutexException
                 ' An abandoned mutex means the previous owner exited without releasing it.
                 ' Ownership still passes to this process, so startup continues.
-                Dim abandonedMutex As Threading.AbandonedMutexException
-                abandonedMutex = ex
                 '別のアプリケーションがミューテックスを解放しないで終了した時
                 hasHandle = True
             End Try

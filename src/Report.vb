@@ -574,7 +574,6 @@ Public Class Report
     End Sub
 
     Public Function GetErrorDetails() As ArrayList
-        Dim infoNo As String = String.Empty
         Dim result As New ArrayList
         Dim index As Integer = 1
 

@@ -45,11 +45,8 @@ Partial Public Class frmMain
 
         ' The loop visits every control on the form, including nested ones, as returned by
         ' GetAllControls.
-        Dim ii As Int32 = 0
         Dim c() As System.Windows.Forms.Control = Utility.GetAllControls(Me)
         For Each c2 As System.Windows.Forms.Control In c
-
-            ii += 1
 
             ' Only controls with bindings have their text cleared. Unbound input keeps its text.
             If c2.DataBindings.Count <> 0 Then

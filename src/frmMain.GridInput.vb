@@ -264,7 +264,7 @@ Partial Public Class frmMain
                 Call Utility.ShowErrMsg(errmsg)
             Else
                 ' The PDF opens with whatever program the shell has associated with .pdf files.
-                Dim ps = System.Diagnostics.Process.Start(docFilePath)
+                System.Diagnostics.Process.Start(docFilePath)
             End If
         Catch ex As Exception
             Call Utility.ShowExceptionErrMsg(Me.Name & "/" & "cmdPDF1_Click", ex)
@@ -287,7 +287,7 @@ Partial Public Class frmMain
                 Dim errmsg = String.Format(My.Resources.ERRMSG0009, docFilePath)
                 Call Utility.ShowErrMsg(errmsg)
             Else
-                Dim ps = System.Diagnostics.Process.Start(docFilePath)
+                System.Diagnostics.Process.Start(docFilePath)
             End If
         Catch ex As Exception
             Call Utility.ShowExceptionErrMsg(Me.Name & "/" & "cmdPDF2_Click", ex)

@@ -926,8 +926,6 @@ Partial Public Class frmMain
                 tmpInstData = _gyomuData.GyomuData.InstData
             End If
 
-            Dim constData As IndexC = _constData
-
             '施設未選択時の処理
             If IsNothing(grdShisetu.CurrentCell) Then
                 Exit Sub
