@@ -547,7 +547,7 @@ Public Class Utility
             ' The enmFileKind values 0 to 8 are the construction report kinds. Their folder names
             ' must differ, or Add throws ArgumentException. A report whose XML is missing is still
             ' added, empty.
-            For i As Integer = 0 To 8
+            For i As Integer = ComData.enmFileKind.FILE_PLAN To ComData.enmFileKind.FILE_OTHRS
                 Dim rep As New Report(CType(i, ComData.enmFileKind), dataPath, koji)
                 Dim xmlPath As String = Path.Combine(dataPath, rep.FileInfo.FolderName, rep.FileInfo.XmlFile)
                 If File.Exists(xmlPath) Then

@@ -19,7 +19,7 @@ Partial Public Class frmMain
         Try
 
             ' InitializeComponent() 呼び出しの後で初期化を追加します。
-            _isKoji = (kind = 0)
+            _isKoji = (kind = ComData.EIZEN)
             _kikan = kikan
             _mode = mode
             _icon = icon
@@ -110,7 +110,7 @@ Partial Public Class frmMain
         Try
 
             ' InitializeComponent() 呼び出しの後で初期化を追加します。
-            _isKoji = (kind = 0)
+            _isKoji = (kind = ComData.EIZEN)
             _kikan = kikan
             _mode = mode
             _icon = icon
@@ -284,7 +284,7 @@ Partial Public Class frmMain
         Dim tn0 As TreeNode = Nothing
         Dim nodes As New List(Of String())
         Select Case kind
-            Case 0
+            Case ComData.EIZEN
                 Label1.Text = "営繕工事"
                 tn0 = New TreeNode("電子媒体（営繕工事)", 0, 0)
                 tn0.Nodes.Add("INDEX", "INDEX_C.XML(工事管理ファイル)", 1, 1)
@@ -304,7 +304,7 @@ Partial Public Class frmMain
                     tn0.Nodes.Add(nodes(i)(0), nodes(i)(1), 3, 2)
                     tn0.Nodes.Item(nodes(i)(0)).ToolTipText = nodes(i)(0)
                 Next
-            Case 1
+            Case ComData.KENCHIKU
                 Label1.Text = "建築設計業務等"
                 tn0 = New TreeNode("電子媒体（建築設計業務等）", 0, 0)
                 tn0.Nodes.Add("INDEX", "INDEX_D.XML(業務管理ファイル)", 1, 1)

@@ -233,9 +233,9 @@ Public Class frmMenu
             Dim frmMain As frmMain
             If frmStart.MultiChecked Then
                 ' This button passes 0 as the first argument, and cmdKenchiku passes 1.
-                frmMain = New frmMain(0, Me.HachuKikan, _datapath, _mode, Me.OptTekiyou.Checked, Me.OptAri.Checked, _constData, _gyomuData, _drawingData, _reportData)
+                frmMain = New frmMain(ComData.EIZEN, Me.HachuKikan, _datapath, _mode, Me.OptTekiyou.Checked, Me.OptAri.Checked, _constData, _gyomuData, _drawingData, _reportData)
             Else
-                frmMain = New frmMain(0, Me.HachuKikan, _datapath, _mode, Me.OptTekiyou.Checked, Me.OptAri.Checked)
+                frmMain = New frmMain(ComData.EIZEN, Me.HachuKikan, _datapath, _mode, Me.OptTekiyou.Checked, Me.OptAri.Checked)
             End If
 
             ' Options checked as applied are locked. If the editor is cancelled below, the menu
@@ -276,10 +276,10 @@ Public Class frmMenu
             ' the Catch.
             Dim parent As frmStart = CType(Me.Owner, frmStart)
             If frmStart.MultiChecked Then
-                frmMain = New frmMain(1, Me.HachuKikan, _datapath, _mode, Me.OptTekiyou.Checked, Me.OptAri.Checked,
+                frmMain = New frmMain(ComData.KENCHIKU, Me.HachuKikan, _datapath, _mode, Me.OptTekiyou.Checked, Me.OptAri.Checked,
                                       parent.Construction, parent.Gyoumu, parent.Draw, parent.Report)
             Else
-                frmMain = New frmMain(1, Me.HachuKikan, _datapath, _mode, Me.OptTekiyou.Checked, Me.OptAri.Checked)
+                frmMain = New frmMain(ComData.KENCHIKU, Me.HachuKikan, _datapath, _mode, Me.OptTekiyou.Checked, Me.OptAri.Checked)
             End If
 
             If frmMain.DialogResult <> DialogResult.Cancel Then

@@ -354,7 +354,7 @@ Public Class frmStart
         If _isKoji Then
             ' Indices 0 to 8 are the nine report kinds of enmFileKind. _reportData must hold a key
             ' for each, or the lookup throws.
-            For i As Integer = 0 To 8
+            For i As Integer = ComData.enmFileKind.FILE_PLAN To ComData.enmFileKind.FILE_OTHRS
                 With _reportData(Utility.GetReportFolderName(CType(i, ComData.enmFileKind)))
                     .LoadFileNames(dataPath)
                 End With
@@ -441,7 +441,7 @@ Public Class frmStart
 
                     'REPORT
                     If _isKoji Then
-                        For i As Integer = 0 To 8
+                        For i As Integer = ComData.enmFileKind.FILE_PLAN To ComData.enmFileKind.FILE_OTHRS
                             'ロードした時点ですべてのReportが存在することを前提
                             With _reportData(Utility.GetReportFolderName(CType(i, ComData.enmFileKind)))
                                 fileName = IO.Path.Combine(folderPath, .FileInfo.FolderName, .FileInfo.XmlFile)
