@@ -184,9 +184,9 @@ Public Class frmMenu
     Public ReadOnly Property HachuKikan() As Integer
         Get
             If OptHachu1.Checked Then
-                Return 1
+                Return ComData.enmKikan.Eizen
             Else
-                Return 2
+                Return ComData.enmKikan.NotEizen
             End If
         End Get
     End Property
