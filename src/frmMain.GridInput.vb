@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Runtime.InteropServices
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form

@@ -1,8 +1,5 @@
 Imports System.IO
 Imports System.Text
-Imports System.Xml
-Imports System.Xml.Serialization
-Imports System.Data.OleDb
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
