@@ -275,7 +275,7 @@ Partial Public Class frmMain
 
         ' Each group binds to a different object. The fields of the media and construction groups
         ' share ConstData, while the ordering and contract groups bind to its sub-objects.
-        Dim tgtCtrl() As GroupBox = New GroupBox() {fraKoujiMedia, fraKouji, fraKoujiHacyu, frmKoujiJyuchu}
+        Dim tgtCtrl() As GroupBox = New GroupBox() {fraKoujiMedia, fraKouji, fraKoujiHacyu, fraKoujiJyuchu}
         For Each tgtGroup As GroupBox In tgtCtrl
             Dim notifyData As NotifyPropertyChanged = Nothing
             Select Case tgtGroup.Name
@@ -283,7 +283,7 @@ Partial Public Class frmMain
                     notifyData = indexC.ConstData
                 Case "fraKoujiHacyu"
                     notifyData = indexC.ConstData.OrderData
-                Case "frmKoujiJyuchu"
+                Case "fraKoujiJyuchu"
                     notifyData = indexC.ConstData.ContData
                 Case Else
 

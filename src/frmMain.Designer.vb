@@ -162,7 +162,7 @@ Partial Class frmMain
         Me.koujitxtInput44 = New System.Windows.Forms.TextBox()
         Me.Label21 = New System.Windows.Forms.Label()
         Me.Label201 = New System.Windows.Forms.Label()
-        Me.frmKoujiJyuchu = New System.Windows.Forms.GroupBox()
+        Me.fraKoujiJyuchu = New System.Windows.Forms.GroupBox()
         Me.koujitxtInput48 = New System.Windows.Forms.TextBox()
         Me.koujitxtInput47 = New System.Windows.Forms.TextBox()
         Me.Label11 = New System.Windows.Forms.Label()
@@ -249,7 +249,7 @@ Partial Class frmMain
         Me.gyomufraMedia.SuspendLayout()
         Me.TabPage1.SuspendLayout()
         Me.fraKoujiHacyu.SuspendLayout()
-        Me.frmKoujiJyuchu.SuspendLayout()
+        Me.fraKoujiJyuchu.SuspendLayout()
         Me.fraKouji.SuspendLayout()
         Me.fraKoujiMedia.SuspendLayout()
         Me.tabBasicInf.SuspendLayout()
@@ -1883,7 +1883,7 @@ Partial Class frmMain
         Me.TabPage1.BackColor = System.Drawing.SystemColors.Control
         Me.TabPage1.Controls.Add(Me.KoujilblSize0)
         Me.TabPage1.Controls.Add(Me.fraKoujiHacyu)
-        Me.TabPage1.Controls.Add(Me.frmKoujiJyuchu)
+        Me.TabPage1.Controls.Add(Me.fraKoujiJyuchu)
         Me.TabPage1.Controls.Add(Me.fraKouji)
         Me.TabPage1.Controls.Add(Me.fraKoujiMedia)
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
@@ -1983,20 +1983,20 @@ Partial Class frmMain
         Me.Label201.TabIndex = 11
         Me.Label201.Text = "発注者コード"
         '
-        'frmKoujiJyuchu
+        'fraKoujiJyuchu
         '
-        Me.frmKoujiJyuchu.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+        Me.fraKoujiJyuchu.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.frmKoujiJyuchu.Controls.Add(Me.koujitxtInput48)
-        Me.frmKoujiJyuchu.Controls.Add(Me.koujitxtInput47)
-        Me.frmKoujiJyuchu.Controls.Add(Me.Label11)
-        Me.frmKoujiJyuchu.Controls.Add(Me.Label101)
-        Me.frmKoujiJyuchu.Location = New System.Drawing.Point(14, 500)
-        Me.frmKoujiJyuchu.Name = "frmKoujiJyuchu"
-        Me.frmKoujiJyuchu.Size = New System.Drawing.Size(710, 72)
-        Me.frmKoujiJyuchu.TabIndex = 3
-        Me.frmKoujiJyuchu.TabStop = False
-        Me.frmKoujiJyuchu.Text = "受注者情報"
+        Me.fraKoujiJyuchu.Controls.Add(Me.koujitxtInput48)
+        Me.fraKoujiJyuchu.Controls.Add(Me.koujitxtInput47)
+        Me.fraKoujiJyuchu.Controls.Add(Me.Label11)
+        Me.fraKoujiJyuchu.Controls.Add(Me.Label101)
+        Me.fraKoujiJyuchu.Location = New System.Drawing.Point(14, 500)
+        Me.fraKoujiJyuchu.Name = "fraKoujiJyuchu"
+        Me.fraKoujiJyuchu.Size = New System.Drawing.Size(710, 72)
+        Me.fraKoujiJyuchu.TabIndex = 3
+        Me.fraKoujiJyuchu.TabStop = False
+        Me.fraKoujiJyuchu.Text = "受注者情報"
         '
         'koujitxtInput48
         '
@@ -2795,8 +2795,8 @@ Partial Class frmMain
         Me.TabPage1.ResumeLayout(False)
         Me.fraKoujiHacyu.ResumeLayout(False)
         Me.fraKoujiHacyu.PerformLayout()
-        Me.frmKoujiJyuchu.ResumeLayout(False)
-        Me.frmKoujiJyuchu.PerformLayout()
+        Me.fraKoujiJyuchu.ResumeLayout(False)
+        Me.fraKoujiJyuchu.PerformLayout()
         Me.fraKouji.ResumeLayout(False)
         Me.fraKouji.PerformLayout()
         Me.fraKoujiMedia.ResumeLayout(False)
@@ -2871,7 +2871,7 @@ Partial Class frmMain
     Friend WithEvents koujitxtInput44 As System.Windows.Forms.TextBox
     Friend WithEvents Label21 As System.Windows.Forms.Label
     Friend WithEvents Label201 As System.Windows.Forms.Label
-    Friend WithEvents frmKoujiJyuchu As System.Windows.Forms.GroupBox
+    Friend WithEvents fraKoujiJyuchu As System.Windows.Forms.GroupBox
     Friend WithEvents koujitxtInput48 As System.Windows.Forms.TextBox
     Friend WithEvents koujitxtInput47 As System.Windows.Forms.TextBox
     Friend WithEvents Label11 As System.Windows.Forms.Label
